@@ -1,0 +1,50 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents menuStripFrmMain As System.Windows.Forms.MenuStrip
+    Friend WithEvents splitContainerFrmMain As System.Windows.Forms.SplitContainer
+    Friend WithEvents pnlKategorier As System.Windows.Forms.Panel
+    Friend WithEvents contextMenuBrowser As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents menuNewRecipe As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menuEditRecipe As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RateToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StarToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StarsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StarsToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StarsToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StarsToolStripMenuItem3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ClearToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents imgListRecept As System.Windows.Forms.ImageList
+    Friend WithEvents toolStripPnlKategorier As System.Windows.Forms.ToolStrip
+    Friend WithEvents btnNewKategori As System.Windows.Forms.ToolStripButton
+    Friend WithEvents pnlRecept As System.Windows.Forms.Panel
+    Friend WithEvents toolStripRecept As System.Windows.Forms.ToolStrip
+    Friend WithEvents chkWebRank As System.Windows.Forms.CheckBox
+    Friend WithEvents cmdResteRanking As System.Windows.Forms.Button
+    Friend WithEvents picStar5 As System.Windows.Forms.PictureBox
+    Friend WithEvents picStar4 As System.Windows.Forms.PictureBox
+    Friend WithEvents picStar3 As System.Windows.Forms.PictureBox
+    Friend WithEvents picStar2 As System.Windows.Forms.PictureBox
+    Friend WithEvents picStar1 As System.Windows.Forms.PictureBox
+    Friend WithEvents chkFavorite As System.Windows.Forms.CheckBox
+    Friend WithEvents browserRecept As System.Windows.Forms.WebBrowser
+    Friend WithEvents splitContainerRecept As System.Windows.Forms.SplitContainer
+    Friend WithEvents statusStrip As System.Windows.Forms.StatusStrip
+    Friend WithEvents menuDeleteRecipe As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents panelRecipeButtons As System.Windows.Forms.Panel
+    Friend WithEvents cmdGetWebRatings As System.Windows.Forms.Button
+    Friend WithEvents FileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NewRecipeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EditSelectedRecipeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DeleteSelectedRecipeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ExitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HelpToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AboutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AddToFavoriteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents txtSearchRecipes As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents cmdSearchRecipes As System.Windows.Forms.ToolStripButton
+    Friend WithEvents browserUpdater As System.Windows.Forms.WebBrowser
+    Friend WithEvents statusSearch As System.Windows.Forms.StatusStrip
+    Friend WithEvents lblSearchStatus As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents tmrStatusBar As System.Windows.Forms.Timer
+End Class
