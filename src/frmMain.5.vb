@@ -26,7 +26,7 @@ Partial Public Class frmMain
             ' The day offset is the last character of the list box name, so the day lists must be
             ' named lstMatsedel0 to lstMatsedel6. For example, lstMatsedel3 with a calendar date
             ' of the 10th gives iDag 13.
-            iDag = Day(datum) + CDbl(Mid$(objSender.Name, Len(objSender.Name), 1))
+            iDag = DateAndTime.Day(datum) + CDbl(Mid$(objSender.Name, Len(objSender.Name), 1))
             ' The old row is found by the selected entry's date (element 3) and recipe uid
             ' (element 2). It is deleted before the same recipe is inserted under the new day.
             objRs.UpdateRecordset("DELETE FROM tblMatsedel WHERE datum=#" & arrSelectedMatsedel(3) & "# AND recept=" & arrSelectedMatsedel(2) & ";")
@@ -45,15 +45,15 @@ Partial Public Class frmMain
 
             objSender.Items.Add(e.Data.GetData(DataFormats.Text, True))
 
-            iDag = Day(datum) + CDbl(Mid$(objSender.Name, Len(objSender.Name), 1))
+            iDag = DateAndTime.Day(datum) + CDbl(Mid$(objSender.Name, Len(objSender.Name), 1))
 
             ' Tab 0 is the category tree and tab 1 is the search tree. Node names begin with a
             ' one-character type prefix, and Mid(..., 2) strips it to leave the recipe uid.
-            Select Case frmMain.tabTree.SelectedIndex
+            Select Case Me.tabTree.SelectedIndex
                 Case 0
-                    objRs.UpdateRecordset("INSERT INTO tblMatsedel (recept, datum) VALUES (" & Mid(frmMain.treeViewRecept.SelectedNode.Name, 2) & ", '" & Year(datum) & "-" & Month(datum) & "-" & iDag & "');")
+                    objRs.UpdateRecordset("INSERT INTO tblMatsedel (recept, datum) VALUES (" & Mid(Me.treeViewRecept.SelectedNode.Name, 2) & ", '" & Year(datum) & "-" & Month(datum) & "-" & iDag & "');")
                 Case 1
-                    objRs.UpdateRecordset("INSERT INTO tblMatsedel (recept, datum) VALUES (" & Mid(frmMain.treeViewSearch.SelectedNode.Name, 2) & ", '" & Year(datum) & "-" & Month(datum) & "-" & iDag & "');")
+                    objRs.UpdateRecordset("INSERT INTO tblMatsedel (recept, datum) VALUES (" & Mid(Me.treeViewSearch.SelectedNode.Name, 2) & ", '" & Year(datum) & "-" & Month(datum) & "-" & iDag & "');")
             End Select
 
             cmdShowRecept.Enabled = False
@@ -87,18 +87,18 @@ Partial Public Class frmMain
                 Next j
             End If
 
-            objLabel(i).Text = WeekdayName(Weekday(datum, FirstDayOfWeek.Sunday), False, FirstDayOfWeek.Sunday) & ", " & MonthName(Month(datum), False) & " " & Day(datum) & " " & Year(datum)
+            objLabel(i).Text = WeekdayName(Weekday(datum, FirstDayOfWeek.Sunday), False, FirstDayOfWeek.Sunday) & ", " & MonthName(Month(datum), False) & " " & DateAndTime.Day(datum) & " " & Year(datum)
 
             ' This steps datum to the next day and rolls over the month and year. For example, Jan
             ' 31 becomes 2/1 and Dec 31 becomes 1/1 of the next year.
-            If Day(datum) = System.DateTime.DaysInMonth(Year(datum), Month(datum)) Then
+            If DateAndTime.Day(datum) = System.DateTime.DaysInMonth(Year(datum), Month(datum)) Then
                 If Month(datum) + 1 = 13 Then
                     datum = "#1/1/" & Year(datum) + 1 & "#"
                 Else
                     datum = "#" & Month(datum) + 1 & "/1/" & Year(datum) & "#"
                 End If
             Else
-                datum = "#" & Month(datum) & "/" & Day(datum) + 1 & "/" & Year(datum) & "#"
+                datum = "#" & Month(datum) & "/" & DateAndTime.Day(datum) + 1 & "/" & Year(datum) & "#"
             End If
 
         Next i
@@ -112,7 +112,7 @@ Partial Public Class frmMain
     ''' generated page has loaded.
     ''' </summary>
     Private Sub browserMatsedel_DocumentCompleted(ByVal sender As System.Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles browserMatsedel.DocumentCompleted
-        With frmMain
+        With Me
             .browserMatsedel.ShowPrintDialog()
         End With
     End Sub
@@ -125,9 +125,9 @@ Partial Public Class frmMain
         Dim dateloop_s As String
         Dim s As Integer
 
-        Dim sFromDate As String = MonthName(Month(objKalender.Datum), False) & " " & Day(objKalender.Datum)
+        Dim sFromDate As String = MonthName(Month(objKalender.Datum), False) & " " & DateAndTime.Day(objKalender.Datum)
         ' The printed range is seven days, from the calendar date to six days after it.
-        Dim sToDate As String = MonthName(Month(DateAdd(DateInterval.Day, 6, objKalender.Datum)), False) & " " & Day(DateAdd(DateInterval.Day, 6, objKalender.Datum))
+        Dim sToDate As String = MonthName(Month(DateAdd(DateInterval.Day, 6, objKalender.Datum)), False) & " " & DateAndTime.Day(DateAdd(DateInterval.Day, 6, objKalender.Datum))
 
         Dim sMenuArea As String = ""
         Dim sRecipeArea As String = ""
@@ -136,7 +136,7 @@ Partial Public Class frmMain
 
         Dim sHTML As String
 
-        With frmMain
+        With Me
 
             sHTML = My.Computer.FileSystem.ReadAllText(sUserPath & "\" & "menu.htm")
 
@@ -164,7 +164,7 @@ Partial Public Class frmMain
 
                 dateloop = DateAdd(DateInterval.Day, s, objKalender.Datum)
 
-                dateloop_s = WeekdayName(Weekday(dateloop, FirstDayOfWeek.Sunday), False, FirstDayOfWeek.Sunday) & ", " & MonthName(Month(dateloop), False) & " " & Day(dateloop)
+                dateloop_s = WeekdayName(Weekday(dateloop, FirstDayOfWeek.Sunday), False, FirstDayOfWeek.Sunday) & ", " & MonthName(Month(dateloop), False) & " " & DateAndTime.Day(dateloop)
 
                 ' Each day appends its own copy of the whole menu area with [date] filled in.
                 sRecipes = sRecipes & Replace(sMenuArea, "[date]", dateloop_s)
@@ -238,9 +238,9 @@ Partial Public Class frmMain
         Dim objF As Array
         With Me
             Select Case objUserInfo.Sprak
-                Case eLanguage.English
+                Case enumSprak.Engelska
                     sTemp = "Type the name of the new category"
-                Case eLanguage.Swedish
+                Case enumSprak.Svenska
                     sTemp = "Ange ett namn på den nya kategorin"
             End Select
 
@@ -251,9 +251,9 @@ Partial Public Class frmMain
                 objR = objRs.GetRecordset("SELECT uid FROM tblKategorier WHERE kategori='" & sKategori & "';")
                 If IsArray(objR) = True Then
                     Select Case objUserInfo.Sprak
-                        Case eLanguage.English
+                        Case enumSprak.Engelska
                             MsgBox("You already have a category named " & sKategori & ". Please chose another name.")
-                        Case eLanguage.Swedish
+                        Case enumSprak.Svenska
                             MsgBox("Det finns redan en kategori med namnet " & sKategori & ". Vänligen välj ett annat namn.")
                     End Select
                     Exit Sub
@@ -311,9 +311,9 @@ Partial Public Class frmMain
             .cmdDownloadRecipes.Enabled = False
             iWebUpdaterStatus = 4
             Select Case objUserInfo.Sprak
-                Case eLanguage.English
+                Case enumSprak.Engelska
                     .lblStatus.Text = "Downloading recipes..."
-                Case eLanguage.Swedish
+                Case enumSprak.Svenska
                     .lblStatus.Text = "Laddar ner recept..."
             End Select
 
@@ -333,9 +333,9 @@ Partial Public Class frmMain
     Private Sub HelpToolStripMenuItem1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles HelpToolStripMenuItem1.Click
         With Me
             Select Case objUserInfo.Sprak
-                Case eLanguage.English
+                Case enumSprak.Engelska
                     System.Diagnostics.Process.Start("http://www.cookbook-updates.example/cookbook/manualfaq.asp")
-                Case eLanguage.Swedish
+                Case enumSprak.Svenska
                     System.Diagnostics.Process.Start("http://www.cookbook-updates-se.example/cookbook/manualfaq.asp")
             End Select
         End With

@@ -15,7 +15,7 @@ Public Class frmRecipe
 
         With Me
             Select Case objUserInfo.Sprak
-                Case ReturnStrings.engelsk
+                Case enumSprak.Engelska
                     .lblPicInfo.Text = "Pictures will be copied to " & sUserPath & "\images\"
                     .lblAnvisningar.Text = "Instructions"
                     .lblHemsida.Text = "Homepage"
@@ -34,7 +34,7 @@ Public Class frmRecipe
                     .chkFavorit.Text = "Favorite"
                     .chkSubmit.Text = "Submit to Internet"
 
-                Case ReturnStrings.svensk
+                Case enumSprak.Svenska
                     .lblPicInfo.Text = "Bilder sparas under " & sUserPath & "\images\"
                     .lblAnvisningar.Text = "Anvisningar"
                     .lblHemsida.Text = "Hemsida"
@@ -59,13 +59,13 @@ Public Class frmRecipe
             If bNewRecipe = True Then
                 'NYTT recept
                 Select Case objUserInfo.Sprak
-                    Case ReturnStrings.engelsk
+                    Case enumSprak.Engelska
                         .Text = "Add new recipe"
-                    Case ReturnStrings.svensk
+                    Case enumSprak.Svenska
                         .Text = "Nytt recept"
                 End Select
                 .chkFavorit.CheckState = CheckState.Unchecked
-                .picRecept.Load(sUserPath & "\images\rcpdefault.jpg")
+                .picRecept.ImageLocation = sUserPath & "\images\rcpdefault.jpg"
                 .chkSubmit.Enabled = True
                 .chkSubmit.CheckState = objUserInfo.SubmitRecipes
                 .txtTitel.Text = ""
@@ -87,9 +87,9 @@ Public Class frmRecipe
                     .chkSubmit.CheckState = CheckState.Unchecked
 
                     Select Case objUserInfo.Sprak
-                        Case ReturnStrings.engelsk
+                        Case enumSprak.Engelska
                             .Text = "Edit recipe '" & arrRecept(1, 0) & "'"
-                        Case ReturnStrings.svensk
+                        Case enumSprak.Svenska
                             .Text = "Redigera recept '" & arrRecept(1, 0) & "'"
                     End Select
                     .iReceptRating = arrRecept(6, 0)
@@ -114,9 +114,9 @@ Public Class frmRecipe
                     End If
 
                     If My.Computer.FileSystem.FileExists(sUserPath & "\images\" & arrRecept(0, 0) & ".jpg") = True Then
-                        .picRecept.Load(sUserPath & "\images\" & arrRecept(0, 0) & ".jpg")
+                        .picRecept.ImageLocation = sUserPath & "\images\" & arrRecept(0, 0) & ".jpg"
                     Else
-                        .picRecept.Load(sUserPath & "\images\rcpdefault.jpg")
+                        .picRecept.ImageLocation = sUserPath & "\images\rcpdefault.jpg"
                     End If
                 End With
             End If
@@ -181,9 +181,9 @@ Public Class frmRecipe
                 If InStr(sEpost, "@") = 0 Or InStr(sEpost, ".") = 0 Then
                     'Mailadress contained invalid characters
                     Select Case objUserInfo.Sprak
-                        Case ReturnStrings.engelsk
+                        Case enumSprak.Engelska
                             MsgBox("Please enter an valid emailadress.")
-                        Case ReturnStrings.svensk
+                        Case enumSprak.Svenska
                             MsgBox("Vänligen ange en korrekt epostadress.")
                     End Select
 
@@ -203,9 +203,9 @@ Public Class frmRecipe
                 'Välj kategori i combobox
                 bSaveOK = False
                 Select Case objUserInfo.Sprak
-                    Case ReturnStrings.engelsk
+                    Case enumSprak.Engelska
                         MsgBox("Please choose a category for your new recipe.")
-                    Case ReturnStrings.svensk
+                    Case enumSprak.Svenska
                         MsgBox("Vänligen välj en kategori för receptet.")
                 End Select
                 .cmbKategorier.Focus()
@@ -215,9 +215,9 @@ Public Class frmRecipe
                 'Ange titel
                 bSaveOK = False
                 Select Case objUserInfo.Sprak
-                    Case ReturnStrings.engelsk
+                    Case enumSprak.Engelska
                         MsgBox("Please enter a titel for your new recipe.")
-                    Case ReturnStrings.svensk
+                    Case enumSprak.Svenska
                         MsgBox("Vänligen ange titel för receptet.")
                 End Select
                 .txtTitel.Focus()
@@ -227,9 +227,9 @@ Public Class frmRecipe
                 'Lägg till ingredienser
                 bSaveOK = False
                 Select Case objUserInfo.Sprak
-                    Case ReturnStrings.engelsk
+                    Case enumSprak.Engelska
                         MsgBox("Please add some ingredients for your new recipe.")
-                    Case ReturnStrings.svensk
+                    Case enumSprak.Svenska
                         MsgBox("Vänligen ange ingredienser för receptet.")
                 End Select
                 .txtIngredients.Focus()
@@ -239,9 +239,9 @@ Public Class frmRecipe
                 'Lägg till anvisningar
                 bSaveOK = False
                 Select Case objUserInfo.Sprak
-                    Case ReturnStrings.engelsk
+                    Case enumSprak.Engelska
                         MsgBox("Please add some instructions for your new recipe.")
-                    Case ReturnStrings.svensk
+                    Case enumSprak.Svenska
                         MsgBox("Vänligen ange anvisningar för recepet.")
                 End Select
                 .txtInstructions.Focus()
@@ -256,9 +256,9 @@ Public Class frmRecipe
                             'Sparning avbryts om receptet redan existerar
                             bSaveOK = False
                             Select Case objUserInfo.Sprak
-                                Case ReturnStrings.engelsk
+                                Case enumSprak.Engelska
                                     MsgBox("A recipe named '" & .txtTitel.Text & "' already exists. Please choose another titel.")
-                                Case ReturnStrings.svensk
+                                Case enumSprak.Svenska
                                     MsgBox("Ett recept med titeln '" & .txtTitel.Text & "' finns redan. Vänligen välj en annan titel.")
                             End Select
                             .txtTitel.Focus()
@@ -279,9 +279,9 @@ Public Class frmRecipe
 
                         objUserInfo.LastSelectedRecept = objExist(0, 0)
                         Select Case objUserInfo.Sprak
-                            Case ReturnStrings.engelsk
+                            Case enumSprak.Engelska
                                 frmMain.lblStatus.Text = "Loading recipes..."
-                            Case ReturnStrings.svensk
+                            Case enumSprak.Svenska
                                 frmMain.lblStatus.Text = "Laddar recept..."
                         End Select
 
@@ -301,9 +301,9 @@ Public Class frmRecipe
                             If My.Computer.FileSystem.FileExists(sUserPath & "\images\" & iReceptUid & ".jpg") = True Then
                                 sFelMeddelande = ""
                                 Select Case objUserInfo.Sprak
-                                    Case ReturnStrings.engelsk
+                                    Case enumSprak.Engelska
                                         sFelMeddelande = "This recipe already contains an picture. Do you want to replace it?"
-                                    Case ReturnStrings.svensk
+                                    Case enumSprak.Svenska
                                         sFelMeddelande = "Receptet innehåller redan en bild. Vill du ersätta den?"
                                 End Select
                                 If MsgBox(sFelMeddelande, MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2) = MsgBoxResult.Yes = True Then
@@ -319,10 +319,10 @@ Public Class frmRecipe
                         sTitel = ""
                         sQuestion = ""
                         Select Case objUserInfo.Sprak
-                            Case ReturnStrings.engelsk
+                            Case enumSprak.Engelska
                                 sQuestion = "Do you really want to delete the picture for this recipe?"
                                 sTitel = "Delete picture"
-                            Case ReturnStrings.svensk
+                            Case enumSprak.Svenska
                                 sQuestion = "Vill du verkligen ta bort bilden för det här receptet?"
                                 sTitel = "Radera bild"
                         End Select
@@ -574,10 +574,10 @@ Public Class frmRecipe
         With Me
             OpenDialog.InitialDirectory = objUserInfo.BildPath
             Select Case objUserInfo.Sprak
-                Case ReturnStrings.engelsk
+                Case enumSprak.Engelska
                     OpenDialog.Title = "Select picture..."
                     OpenDialog.Filter = "Image files (*.jpg)|*.jpg"
-                Case ReturnStrings.svensk
+                Case enumSprak.Svenska
                     OpenDialog.Title = "Välj bild..."
                     OpenDialog.Filter = "Bildfiler (*.jpg)|*.jpg"
             End Select
@@ -594,10 +594,10 @@ Public Class frmRecipe
     Private Sub cmdDelPicture_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdDelPicture.Click
         With Me
             If My.Computer.FileSystem.FileExists(sUserPath & "\images\" & iReceptUid & ".jpg") = True Then
-                .picRecept.Load(sUserPath & "\images\rcpdefault.jpg")
+                .picRecept.ImageLocation = sUserPath & "\images\rcpdefault.jpg"
                 bDeleteImage = True
             Else
-                .picRecept.Load(sUserPath & "\images\rcpdefault.jpg")
+                .picRecept.ImageLocation = sUserPath & "\images\rcpdefault.jpg"
                 .txtPicture.Text = ""
             End If
         End With

@@ -60,7 +60,7 @@ Public Class usrKalender
 
             ' Languages other than these two keep the captions set in the designer.
             Select Case objUserInfo.Sprak
-                Case Sprak.Engelsk
+                Case enumSprak.Engelska
                     .cmdToday.Text = "Go to today"
                     .lblSunday.Text = "Su"
                     .lblMonday.Text = "Mo"
@@ -69,7 +69,7 @@ Public Class usrKalender
                     .lblThursday.Text = "Th"
                     .lblFriday.Text = "Fr"
                     .lblSaturday.Text = "Sa"
-                Case Sprak.Svensk
+                Case enumSprak.Svenska
                     .cmdToday.Text = "Gå till idag"
                     .lblSunday.Text = "Sö"
                     .lblMonday.Text = "Må"
@@ -84,10 +84,10 @@ Public Class usrKalender
             RitaKalender()
 
             'Markera dagen som finns i sDatum
-            arrLabels(Day(sDatum) + (iStartDag - 2)).BorderStyle = BorderStyle.FixedSingle
+            arrLabels(DateAndTime.Day(sDatum) + (iStartDag - 2)).BorderStyle = BorderStyle.FixedSingle
             ' iStartDag is only set by RitaKalender, so this highlight has to stay after that
             ' call.
-            arrLabels(Day(sDatum) + (iStartDag - 2)).Font = New System.Drawing.Font(arrLabels(Day(sDatum) + (iStartDag - 2)).Font, Drawing.FontStyle.Bold) 'Sätt den till fet
+            arrLabels(DateAndTime.Day(sDatum) + (iStartDag - 2)).Font = New System.Drawing.Font(arrLabels(DateAndTime.Day(sDatum) + (iStartDag - 2)).Font, Drawing.FontStyle.Bold) 'Sätt den till fet
         End With
     End Sub
 
@@ -135,10 +135,10 @@ Public Class usrKalender
             'Rita kalendern
             RitaKalender()
             'Sätt dagens dag fet samt enkel kant
-            arrLabels(Day(sDatum) + (iStartDag - 2)).BorderStyle = BorderStyle.FixedSingle
+            arrLabels(DateAndTime.Day(sDatum) + (iStartDag - 2)).BorderStyle = BorderStyle.FixedSingle
             ' Same rule as in Load: the highlight needs iStartDag from the RitaKalender call just
             ' above.
-            arrLabels(Day(sDatum) + (iStartDag - 2)).Font = New System.Drawing.Font(arrLabels(Day(sDatum) + (iStartDag - 2)).Font, Drawing.FontStyle.Bold) 'Sätt den till fet
+            arrLabels(DateAndTime.Day(sDatum) + (iStartDag - 2)).Font = New System.Drawing.Font(arrLabels(DateAndTime.Day(sDatum) + (iStartDag - 2)).Font, Drawing.FontStyle.Bold) 'Sätt den till fet
             ' Going to today notifies the host; moving between months does not.
             RaiseEvent KalenderClick()
         End With

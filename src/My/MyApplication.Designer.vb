@@ -16,6 +16,11 @@ Namespace My
       Me.MainForm = Global.FennoZa.My.Forms.frmMain
     End Sub
 
+    <Global.System.Diagnostics.DebuggerStepThroughAttribute()> _
+    Protected Overrides Sub OnCreateSplashScreen()
+      Me.SplashScreen = Global.FennoZa.My.Forms.frmSplash
+    End Sub
+
   End Class
 
 End Namespace

@@ -1,0 +1,9 @@
+#!/usr/bin/env bash
+# Puts the files the installer puts in place into $HOME/Velvelix/Cookbook, each only where absent:
+# the recipe database main.rcp made from schema.sql, the page templates and images/rcpdefault.jpg.
+set -e
+here="$(cd "$(dirname "$0")" && pwd)"
+dest="$HOME/Velvelix/Cookbook"
+mkdir -p "$dest/images"
+cp -rn "$here/userfiles/." "$dest/"
+[ -f "$dest/main.rcp" ] || python3 -c 'import sqlite3, sys; sqlite3.connect(sys.argv[1]).executescript(open(sys.argv[2]).read())' "$dest/main.rcp" "$here/schema.sql"
