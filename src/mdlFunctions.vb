@@ -686,7 +686,7 @@ Module mdlFunctions
                         arrData(2) = arr1(0, 0)
                     Else
                         objRs.UpdateRecordset("INSERT INTO tblKategorier (webuid, kategori) VALUES (" & Val(arrData(2)) & ", '" & SqlText(arrData(12)) & "');")
-                        arr2 = objRs.GetRecordset("SELECT TOP 1, uid FROM tblKategorier ORDER BY uid DESC;")
+                        arr2 = objRs.GetRecordset("SELECT TOP 1 uid FROM tblKategorier ORDER BY uid DESC;")
                         arrData(2) = arr2(0, 0)
                     End If
 
@@ -706,7 +706,7 @@ Module mdlFunctions
                 End If
                 iTidRating = 0
             Next
-            arr2 = objRs.GetRecordset("SELECT TOP 1, uid FROM tblRecept ORDER BY uid DESC;")
+            arr2 = objRs.GetRecordset("SELECT TOP 1 uid FROM tblRecept ORDER BY uid DESC;")
             objUserInfo.LastSelectedRecept = arr2(0, 0)
             If iCount = 0 Then
                 Select Case objUserInfo.Sprak
@@ -756,7 +756,7 @@ Module mdlFunctions
         Dim i As Integer
 
         With frmMain
-            arrTemp = objRs.GetRecordset("SELECT TOP " & iAntal & ", uid, titel, kategori FROM tblRecept ORDER BY uid DESC;")
+            arrTemp = objRs.GetRecordset("SELECT TOP " & iAntal & " uid, titel, kategori FROM tblRecept ORDER BY uid DESC;")
             Try
                 .treeViewRecept.BeginUpdate()
                 For x = 0 To .treeViewRecept.Nodes(2).Nodes.Count - 1

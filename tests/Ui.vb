@@ -1,0 +1,154 @@
+' Test helpers: each test runs in a process of its own with a fresh HOME, starts the program as a
+' user does, and answers its dialogs as a user would.
+Imports System.Runtime.CompilerServices
+Imports System.Reflection
+Imports FennoZa.My
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+Public Module Ui
+    Private ReadOnly lstAnswers As New List(Of Func(Of Form, Boolean))
+    Private ReadOnly lstHandled As New List(Of Form)
+    Private WithEvents tmrAnswer As Timer
+    ''' <summary>The text of every message box the program showed, in order.</summary>
+    Public ReadOnly Messages As New List(Of String)
+    ''' <summary>The type names of the forms the program showed, in order.</summary>
+    Public ReadOnly Shown As New List(Of String)
+
+    ''' <summary>
+    ''' In the test runner: runs the calling test again in a new process with a fresh HOME holding
+    ''' the installed user files (and the given images\star.jpg), fails with its output unless it
+    ''' passes, and returns True. In that process: returns False, and the test goes on.
+    ''' </summary>
+    Public Function Isolated(Optional ByVal sStarJpg As String = Nothing, <CallerMemberName> Optional ByVal sTest As String = "") As Boolean
+        If Environment.GetEnvironmentVariable("FENNOZA_TEST_CHILD") = "1" Then Return False
+        Dim sType As String = New StackFrame(1).GetMethod().DeclaringType.FullName
+        Dim sHome As String = Path.Combine(Path.GetTempPath(), "fennoza-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(sHome)
+        Dim sDir As String = Path.GetDirectoryName(GetType(Ui).Assembly.Location)
+        Run("bash", """" & Path.Combine(sDir, "install.sh") & """", sHome, 30000)
+        If sStarJpg IsNot Nothing Then File.WriteAllText(Path.Combine(sHome, "Velvelix/Cookbook/images/star.jpg"), sStarJpg)
+        Dim sOut As String = ""
+        Run("mono", """" & Environment.GetCommandLineArgs()(0) & """ """ & GetType(Ui).Assembly.Location & """ -verbose -method """ & sType & "." & sTest & """", sHome, 180000, sOut)
+        ' The result line decides: Mono may still crash while it unloads the test's application domain.
+        Assert.True(sOut.Contains(sType & "." & sTest & " [FINISHED]") AndAlso Not sOut.Contains("[FAIL]"), sTest & " failed in its own process:" & vbLf & sOut)
+        Return True
+    End Function
+
+    Private Function Run(ByVal sFile As String, ByVal sArgs As String, ByVal sHome As String, ByVal iTimeout As Integer, Optional ByRef sOut As String = "") As Integer
+        Dim psi As New ProcessStartInfo(sFile, sArgs)
+        psi.UseShellExecute = False
+        psi.RedirectStandardOutput = True
+        psi.RedirectStandardError = True
+        psi.EnvironmentVariables("HOME") = sHome
+        psi.EnvironmentVariables("FENNOZA_TEST_CHILD") = "1"
+        Using p As Process = Process.Start(psi)
+            Dim tErr = p.StandardError.ReadToEndAsync()
+            Dim tOut = p.StandardOutput.ReadToEndAsync()
+            If Not p.WaitForExit(iTimeout) Then p.Kill()
+            sOut = tOut.Result & tErr.Result
+            Return p.ExitCode
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' Starts the program as it starts: frmMain as My.Forms makes it, the language asked on the
+    ''' first run (English unless sSprak says otherwise), then the trial dialog passed with OK.
+    ''' </summary>
+    Public Function StartProgram(Optional ByVal iSprak As Integer = 0, Optional ByVal bPassTrial As Boolean = True) As frmMain
+        tmrAnswer = New Timer With {.Interval = 50, .Enabled = True}
+        Answer(Of frmSprak)(Sub(f)
+                                f.cmbSprak.SelectedIndex = iSprak
+                                f.OK_Button.PerformClick()
+                            End Sub)
+        Dim main As frmMain = MyProject.Forms.frmMain
+        main.Show()
+        WaitFor(Function() MyProject.Forms.frmLogin.Visible OrElse main.Enabled)
+        Pump(100)
+        If bPassTrial AndAlso MyProject.Forms.frmLogin.Visible Then MyProject.Forms.frmLogin.cmdOk.PerformClick()
+        Pump()
+        Return main
+    End Function
+
+    ''' <summary>Answers the next form of type T that opens with the action.</summary>
+    Public Sub Answer(Of T As Form)(ByVal action As Action(Of T))
+        lstAnswers.Add(Function(f As Form)
+                           If Not TypeOf f Is T Then Return False
+                           f.BeginInvoke(action, f)
+                           Return True
+                       End Function)
+    End Sub
+
+    ''' <summary>Answers the next message box (or input box) by clicking the button with that text.</summary>
+    Public Sub AnswerMessage(ByVal sButton As String, Optional ByVal sInput As String = Nothing)
+        lstAnswers.Add(Function(f As Form)
+                           If f.GetType().Assembly IsNot GetType(Form).Assembly AndAlso f.GetType().Assembly IsNot GetType(Interaction).Assembly Then Return False
+                           If sInput IsNot Nothing Then FindAll(Of TextBox)(f)(0).Text = sInput
+                           f.BeginInvoke(New Action(Sub() ClickButton(f, sButton)))
+                           Return True
+                       End Function)
+    End Sub
+
+    Private Sub tmrAnswer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tmrAnswer.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If Not f.Visible OrElse lstHandled.Contains(f) Then Continue For
+            If Not Shown.Contains(f.GetType().Name) Then Shown.Add(f.GetType().Name)
+            Dim fld As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+            If fld IsNot Nothing Then Messages.Add(fld.GetValue(f))
+            For Each a In lstAnswers
+                If a(f) Then
+                    lstHandled.Add(f)
+                    lstAnswers.Remove(a)
+                    Exit For
+                End If
+            Next
+            ' A message box nobody answers is closed, so that a test fails on its assertions
+            ' instead of hanging.
+            If fld IsNot Nothing AndAlso Not lstHandled.Contains(f) Then
+                lstHandled.Add(f)
+                f.BeginInvoke(New Action(Sub() f.Close()))
+            End If
+        Next
+    End Sub
+
+    Private Sub ClickButton(ByVal f As Form, ByVal sText As String)
+        Dim fld As FieldInfo = f.GetType().GetField("buttons", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Dim arrButtons As IEnumerable(Of Button) = If(fld IsNot Nothing, CType(fld.GetValue(f), Button()).Where(Function(b) b IsNot Nothing), FindAll(Of Button)(f))
+        Dim btn As Button = arrButtons.First(Function(b) b.Text.Replace("&", "") = sText)
+        If btn.DialogResult <> DialogResult.None Then f.DialogResult = btn.DialogResult
+        btn.PerformClick()
+    End Sub
+
+    Public Function FindAll(Of T As Control)(ByVal c As Control) As List(Of T)
+        Dim lst As New List(Of T)
+        For Each child As Control In c.Controls
+            If TypeOf child Is T Then lst.Add(child)
+            lst.AddRange(FindAll(Of T)(child))
+        Next
+        Return lst
+    End Function
+
+    ''' <summary>Lets the program handle its messages for a while.</summary>
+    Public Sub Pump(Optional ByVal iMs As Integer = 300)
+        Dim t As Date = Date.Now.AddMilliseconds(iMs)
+        While Date.Now < t
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        End While
+    End Sub
+
+    Public Function WaitFor(ByVal cond As Func(Of Boolean), Optional ByVal iMs As Integer = 20000) As Boolean
+        Dim t As Date = Date.Now.AddMilliseconds(iMs)
+        While Date.Now < t
+            If cond() Then Return True
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        End While
+        Return cond()
+    End Function
+
+    ''' <summary>The path of a file under the user's cookbook folder.</summary>
+    Public Function UserFile(ByVal sName As String) As String
+        Return Path.Combine(Environment.GetEnvironmentVariable("HOME"), "Velvelix", "Cookbook", sName)
+    End Function
+End Module
