@@ -5,7 +5,7 @@ set -e
 cd "$(dirname "$0")"
 dotnet build src/FennoZa.vbproj -c Release -nologo -v q
 bash src/bin/Release/install.sh
-export MONO_IOMAP=all
+export MONO_IOMAP=all MONO_BROWSER_ENGINE=webkit
 cd src/bin/Release
 if [ -z "$DISPLAY" ]; then
   exec xvfb-run -a -s "-screen 0 1280x900x24" mono FennoZa.exe "$@"

@@ -21,11 +21,11 @@ Partial Class frmMain
     Friend WithEvents toolStripRecept As System.Windows.Forms.ToolStrip
     Friend WithEvents chkWebRank As System.Windows.Forms.CheckBox
     Friend WithEvents cmdResteRanking As System.Windows.Forms.Button
-    Friend WithEvents picStar5 As System.Windows.Forms.PictureBox
-    Friend WithEvents picStar4 As System.Windows.Forms.PictureBox
-    Friend WithEvents picStar3 As System.Windows.Forms.PictureBox
-    Friend WithEvents picStar2 As System.Windows.Forms.PictureBox
-    Friend WithEvents picStar1 As System.Windows.Forms.PictureBox
+    Friend WithEvents picStar5 As StarPictureBox
+    Friend WithEvents picStar4 As StarPictureBox
+    Friend WithEvents picStar3 As StarPictureBox
+    Friend WithEvents picStar2 As StarPictureBox
+    Friend WithEvents picStar1 As StarPictureBox
     Friend WithEvents chkFavorite As System.Windows.Forms.CheckBox
     Friend WithEvents browserRecept As System.Windows.Forms.WebBrowser
     Friend WithEvents splitContainerRecept As System.Windows.Forms.SplitContainer

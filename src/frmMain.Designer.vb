@@ -96,11 +96,11 @@ Partial Class frmMain
         Me.chkFavorite = New System.Windows.Forms.CheckBox
         Me.chkWebRank = New System.Windows.Forms.CheckBox
         Me.cmdResteRanking = New System.Windows.Forms.Button
-        Me.picStar5 = New System.Windows.Forms.PictureBox
-        Me.picStar4 = New System.Windows.Forms.PictureBox
-        Me.picStar3 = New System.Windows.Forms.PictureBox
-        Me.picStar2 = New System.Windows.Forms.PictureBox
-        Me.picStar1 = New System.Windows.Forms.PictureBox
+        Me.picStar5 = New StarPictureBox
+        Me.picStar4 = New StarPictureBox
+        Me.picStar3 = New StarPictureBox
+        Me.picStar2 = New StarPictureBox
+        Me.picStar1 = New StarPictureBox
         Me.statusStrip = New System.Windows.Forms.StatusStrip
         Me.lblStatus = New System.Windows.Forms.ToolStripStatusLabel
         Me.lblSearchResult = New System.Windows.Forms.ToolStripStatusLabel

@@ -37,11 +37,11 @@ Partial Class frmRecipe
         Me.picRecept = New System.Windows.Forms.PictureBox
         Me.chkFavorit = New System.Windows.Forms.CheckBox
         Me.cmdResteRanking = New System.Windows.Forms.Button
-        Me.picStar5 = New System.Windows.Forms.PictureBox
-        Me.picStar4 = New System.Windows.Forms.PictureBox
-        Me.picStar3 = New System.Windows.Forms.PictureBox
-        Me.picStar2 = New System.Windows.Forms.PictureBox
-        Me.picStar1 = New System.Windows.Forms.PictureBox
+        Me.picStar5 = New StarPictureBox
+        Me.picStar4 = New StarPictureBox
+        Me.picStar3 = New StarPictureBox
+        Me.picStar2 = New StarPictureBox
+        Me.picStar1 = New StarPictureBox
         Me.chkSubmit = New System.Windows.Forms.CheckBox
         Me.cmdCancel = New System.Windows.Forms.Button
         Me.cmdSave = New System.Windows.Forms.Button
@@ -451,11 +451,11 @@ Partial Class frmRecipe
     Friend WithEvents cmdCancel As System.Windows.Forms.Button
     Friend WithEvents cmdSave As System.Windows.Forms.Button
     Friend WithEvents chkSubmit As System.Windows.Forms.CheckBox
-    Friend WithEvents picStar5 As System.Windows.Forms.PictureBox
-    Friend WithEvents picStar4 As System.Windows.Forms.PictureBox
-    Friend WithEvents picStar3 As System.Windows.Forms.PictureBox
-    Friend WithEvents picStar2 As System.Windows.Forms.PictureBox
-    Friend WithEvents picStar1 As System.Windows.Forms.PictureBox
+    Friend WithEvents picStar5 As StarPictureBox
+    Friend WithEvents picStar4 As StarPictureBox
+    Friend WithEvents picStar3 As StarPictureBox
+    Friend WithEvents picStar2 As StarPictureBox
+    Friend WithEvents picStar1 As StarPictureBox
     Friend WithEvents cmdResteRanking As System.Windows.Forms.Button
     Friend WithEvents chkFavorit As System.Windows.Forms.CheckBox
     Friend WithEvents picRecept As System.Windows.Forms.PictureBox

@@ -234,7 +234,7 @@ Module mdlFunctions
                 sMessage = Replace(sMessage, "[servings]", "N/A")
             End If
 
-            If arrRecept(3, 0).ToString <> "00:00" Then
+            If arrRecept(3, 0).ToString <> "00:00" And arrRecept(3, 0).ToString <> "" Then
                 sMessage = Replace(sMessage, "[time]", arrRecept(3, 0))
             Else
                 sMessage = Replace(sMessage, "[time]", "N/A")

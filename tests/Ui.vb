@@ -37,17 +37,35 @@ Public Module Ui
 
     Private Function Run(ByVal sFile As String, ByVal sArgs As String, ByVal sHome As String, ByVal iTimeout As Integer, Optional ByRef sOut As String = "") As Integer
         Dim psi As New ProcessStartInfo(sFile, sArgs)
+        Dim sbOut As New Text.StringBuilder
         psi.UseShellExecute = False
         psi.RedirectStandardOutput = True
         psi.RedirectStandardError = True
         psi.EnvironmentVariables("HOME") = sHome
         psi.EnvironmentVariables("FENNOZA_TEST_CHILD") = "1"
-        Using p As Process = Process.Start(psi)
-            Dim tErr = p.StandardError.ReadToEndAsync()
-            Dim tOut = p.StandardOutput.ReadToEndAsync()
-            If Not p.WaitForExit(iTimeout) Then p.Kill()
-            sOut = tOut.Result & tErr.Result
-            Return p.ExitCode
+        Using p As New Process With {.StartInfo = psi}
+            Dim collect As DataReceivedEventHandler = Sub(s, e)
+                                                          SyncLock sbOut
+                                                              sbOut.AppendLine(e.Data)
+                                                          End SyncLock
+                                                      End Sub
+            AddHandler p.OutputDataReceived, collect
+            AddHandler p.ErrorDataReceived, collect
+            p.Start()
+            p.BeginOutputReadLine()
+            p.BeginErrorReadLine()
+            ' Mono may hang while it unloads the test's domain: the end of the tests ends the run.
+            Dim t As Date = Date.Now.AddMilliseconds(iTimeout)
+            While Not p.WaitForExit(200) AndAlso Date.Now < t
+                SyncLock sbOut
+                    If sbOut.ToString().Contains("Finished:    FennoZa.Tests") Then Exit While
+                End SyncLock
+            End While
+            If Not p.WaitForExit(3000) Then p.Kill()
+            SyncLock sbOut
+                sOut = sbOut.ToString()
+            End SyncLock
+            Return If(p.HasExited, p.ExitCode, -1)
         End Using
     End Function
 
@@ -56,6 +74,8 @@ Public Module Ui
     ''' first run (English unless sSprak says otherwise), then the trial dialog passed with OK.
     ''' </summary>
     Public Function StartProgram(Optional ByVal iSprak As Integer = 0, Optional ByVal bPassTrial As Boolean = True) As frmMain
+        ' The test's thread becomes the program's UI thread, as Application.Run makes it.
+        Threading.SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
         tmrAnswer = New Timer With {.Interval = 50, .Enabled = True}
         Answer(Of frmSprak)(Sub(f)
                                 f.cmbSprak.SelectedIndex = iSprak
@@ -146,6 +166,22 @@ Public Module Ui
         End While
         Return cond()
     End Function
+
+    ' The program's module is touched only from these helpers: its first use makes the user's
+    ' settings, which must happen in the test's own process, never in the runner.
+
+    ''' <summary>Runs SQL on the program's open database, as test data.</summary>
+    Public Sub Sql(ByVal ParamArray arrSql() As String)
+        For Each s As String In arrSql
+            objRs.UpdateRecordset(s)
+        Next
+    End Sub
+
+    ''' <summary>Fills the recipe tree again, as F5 does.</summary>
+    Public Sub ReloadTree()
+        ListaKategorier()
+        SenasteRecepten(objUserInfo.NrLatestRecipes)
+    End Sub
 
     ''' <summary>The path of a file under the user's cookbook folder.</summary>
     Public Function UserFile(ByVal sName As String) As String

@@ -3,10 +3,9 @@
 set -e
 cd "$(dirname "$0")/.."
 dotnet build tests/FennoZa.Tests.vbproj -c Release -nologo -v q
-runner="$HOME/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
-export MONO_IOMAP=all
+export MONO_IOMAP=all MONO_BROWSER_ENGINE=webkit
 cd tests/bin/Release
 if [ -z "$DISPLAY" ]; then
-  exec xvfb-run -a -s "-screen 0 1280x900x24" mono "$runner" FennoZa.Tests.dll -noappdomain "$@"
+  exec xvfb-run -a -s "-screen 0 1280x900x24" mono xunit.console.exe FennoZa.Tests.dll -noappdomain "$@"
 fi
-exec mono "$runner" FennoZa.Tests.dll -noappdomain "$@"
+exec mono xunit.console.exe FennoZa.Tests.dll -noappdomain "$@"
