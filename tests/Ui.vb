@@ -113,8 +113,11 @@ Public Module Ui
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If Not f.Visible OrElse lstHandled.Contains(f) Then Continue For
             If Not Shown.Contains(f.GetType().Name) Then Shown.Add(f.GetType().Name)
+            ' Message boxes, and Mono's dialog for an exception the program does not catch, are noted.
             Dim fld As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+            Dim bNote As Boolean = fld IsNot Nothing OrElse TypeOf f Is ThreadExceptionDialog
             If fld IsNot Nothing Then Messages.Add(fld.GetValue(f))
+            If TypeOf f Is ThreadExceptionDialog Then Messages.Add(String.Join(vbLf, FindAll(Of Control)(f).Select(Function(c) c.Text)))
             For Each a In lstAnswers
                 If a(f) Then
                     lstHandled.Add(f)
@@ -122,9 +125,8 @@ Public Module Ui
                     Exit For
                 End If
             Next
-            ' A message box nobody answers is closed, so that a test fails on its assertions
-            ' instead of hanging.
-            If fld IsNot Nothing AndAlso Not lstHandled.Contains(f) Then
+            ' One nobody answers is closed, so that a test fails on its assertions instead of hanging.
+            If bNote AndAlso Not lstHandled.Contains(f) Then
                 lstHandled.Add(f)
                 f.BeginInvoke(New Action(Sub() f.Close()))
             End If
@@ -137,6 +139,16 @@ Public Module Ui
         Dim btn As Button = arrButtons.First(Function(b) b.Text.Replace("&", "") = sText)
         If btn.DialogResult <> DialogResult.None Then f.DialogResult = btn.DialogResult
         btn.PerformClick()
+    End Sub
+
+    ''' <summary>Clicks a control that has no PerformClick, as a user's click does.</summary>
+    Public Sub Click(ByVal c As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Raises a key going up on a control, as a user's key does.</summary>
+    Public Sub KeyUp(ByVal c As Control, ByVal k As Keys)
+        GetType(Control).GetMethod("OnKeyUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {New KeyEventArgs(k)})
     End Sub
 
     Public Function FindAll(Of T As Control)(ByVal c As Control) As List(Of T)
