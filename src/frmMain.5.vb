@@ -4,7 +4,6 @@ Partial Public Class frmMain
     ' This function handles the drag and drop event of matsedelsdagarna
     Private Sub lstMatsedelDragDrop(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles lstMatsedel0.DragDrop, lstMatsedel1.DragDrop, lstMatsedel2.DragDrop, lstMatsedel3.DragDrop, lstMatsedel4.DragDrop, lstMatsedel5.DragDrop, lstMatsedel6.DragDrop
         Dim objSender As ListBox
-        Dim iDag As Integer
         Dim i As Integer
         Dim datum As Date = objKalender.Datum
 
@@ -25,12 +24,12 @@ Partial Public Class frmMain
 
             ' The day offset is the last character of the list box name, so the day lists must be
             ' named lstMatsedel0 to lstMatsedel6. For example, lstMatsedel3 with a calendar date
-            ' of the 10th gives iDag 13.
-            iDag = DateAndTime.Day(datum) + CDbl(Mid$(objSender.Name, Len(objSender.Name), 1))
+            ' of the 30th of a 30-day month gives the 3rd of the next month.
+            datum = DateAdd(DateInterval.Day, CDbl(Mid$(objSender.Name, Len(objSender.Name), 1)), datum)
             ' The old row is found by the selected entry's date (element 3) and recipe uid
             ' (element 2). It is deleted before the same recipe is inserted under the new day.
             objRs.UpdateRecordset("DELETE FROM tblMatsedel WHERE datum=#" & arrSelectedMatsedel(3) & "# AND recept=" & arrSelectedMatsedel(2) & ";")
-            objRs.UpdateRecordset("INSERT INTO tblMatsedel (recept, datum) VALUES (" & arrSelectedMatsedel(2) & ", '" & Year(datum) & "-" & Month(datum) & "-" & iDag & "');")
+            objRs.UpdateRecordset("INSERT INTO tblMatsedel (recept, datum) VALUES (" & arrSelectedMatsedel(2) & ", '" & Year(datum) & "-" & Month(datum) & "-" & DateAndTime.Day(datum) & "');")
 
             cmdShowRecept.Enabled = False
             cmdRemoveFromMatsedel.Enabled = False
@@ -45,15 +44,15 @@ Partial Public Class frmMain
 
             objSender.Items.Add(e.Data.GetData(DataFormats.Text, True))
 
-            iDag = DateAndTime.Day(datum) + CDbl(Mid$(objSender.Name, Len(objSender.Name), 1))
+            datum = DateAdd(DateInterval.Day, CDbl(Mid$(objSender.Name, Len(objSender.Name), 1)), datum)
 
             ' Tab 0 is the category tree and tab 1 is the search tree. Node names begin with a
             ' one-character type prefix, and Mid(..., 2) strips it to leave the recipe uid.
             Select Case Me.tabTree.SelectedIndex
                 Case 0
-                    objRs.UpdateRecordset("INSERT INTO tblMatsedel (recept, datum) VALUES (" & Mid(Me.treeViewRecept.SelectedNode.Name, 2) & ", '" & Year(datum) & "-" & Month(datum) & "-" & iDag & "');")
+                    objRs.UpdateRecordset("INSERT INTO tblMatsedel (recept, datum) VALUES (" & Mid(Me.treeViewRecept.SelectedNode.Name, 2) & ", '" & Year(datum) & "-" & Month(datum) & "-" & DateAndTime.Day(datum) & "');")
                 Case 1
-                    objRs.UpdateRecordset("INSERT INTO tblMatsedel (recept, datum) VALUES (" & Mid(Me.treeViewSearch.SelectedNode.Name, 2) & ", '" & Year(datum) & "-" & Month(datum) & "-" & iDag & "');")
+                    objRs.UpdateRecordset("INSERT INTO tblMatsedel (recept, datum) VALUES (" & Mid(Me.treeViewSearch.SelectedNode.Name, 2) & ", '" & Year(datum) & "-" & Month(datum) & "-" & DateAndTime.Day(datum) & "');")
             End Select
 
             cmdShowRecept.Enabled = False

@@ -46,7 +46,7 @@ Public Class MailTests
             f.txtSmtp.Text = "127.0.0.1"
             f.txtPort.Text = CStr(iPort)
             f.txtPassword.Text = "secret"
-            Click(f.lblShowHide)
+            Raise(f.lblShowHide, "OnClick", EventArgs.Empty)
             Assert.True(f.cmdSend.Enabled)
             Assert.DoesNotContain("secret", File.ReadAllText(UserFile("erecept.dat")))
             f.txtToEpost.Text = "friend@example.org"
@@ -78,12 +78,12 @@ Public Class MailTests
         f.txtMail.Text = "me@example.org"
         f.txtSmtp.Text = "127.0.0.1"
         f.txtPort.Text = "twenty-five"
-        Click(f.lblShowHide)
+        Raise(f.lblShowHide, "OnClick", EventArgs.Empty)
         Assert.Equal("You must enter an numeric value for Port.", Messages.Last())
         Assert.False(File.Exists(UserFile("erecept.dat")))
         Assert.Equal("<< Hide settings >>", f.lblShowHide.Text)
         f.txtPort.Text = "25"
-        Click(f.lblShowHide)
+        Raise(f.lblShowHide, "OnClick", EventArgs.Empty)
         f.cmdSend.PerformClick()
         Assert.Equal("Please enter an valid emailadress.", Messages.Last())
         f.txtToEpost.Text = "not an address"

@@ -141,14 +141,20 @@ Public Module Ui
         btn.PerformClick()
     End Sub
 
-    ''' <summary>Clicks a control that has no PerformClick, as a user's click does.</summary>
-    Public Sub Click(ByVal c As Control)
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+    ''' <summary>
+    ''' Raises an event of a control as the user's mouse or keyboard does, by its On method
+    ''' (OnClick, OnKeyUp, OnMouseDown, OnDragDrop, OnAfterLabelEdit, ...).
+    ''' </summary>
+    Public Sub Raise(ByVal c As Control, ByVal sOn As String, ByVal e As EventArgs)
+        c.GetType().GetMethod(sOn, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(c, {e})
     End Sub
 
-    ''' <summary>Raises a key going up on a control, as a user's key does.</summary>
-    Public Sub KeyUp(ByVal c As Control, ByVal k As Keys)
-        GetType(Control).GetMethod("OnKeyUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {New KeyEventArgs(k)})
+    ''' <summary>Edits a tree node's label as a user does: begin, type the text, end.</summary>
+    Public Sub EditLabel(ByVal node As TreeNode, ByVal sText As String)
+        node.TreeView.SelectedNode = node
+        node.BeginEdit()
+        FindAll(Of TextBox)(node.TreeView)(0).Text = sText
+        node.EndEdit(False)
     End Sub
 
     Public Function FindAll(Of T As Control)(ByVal c As Control) As List(Of T)
@@ -188,6 +194,16 @@ Public Module Ui
             objRs.UpdateRecordset(s)
         Next
     End Sub
+
+    ''' <summary>The rows of a query on the program's open database, as Nothing or (field, record).</summary>
+    Public Function Query(ByVal sSql As String) As Object(,)
+        Return objRs.GetRecordset(sSql)
+    End Function
+
+    ''' <summary>The program's settings object.</summary>
+    Public Function Settings() As UserInfo
+        Return objUserInfo
+    End Function
 
     ''' <summary>Fills the recipe tree again, as F5 does.</summary>
     Public Sub ReloadTree()

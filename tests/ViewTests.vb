@@ -55,7 +55,7 @@ Public Class ViewTests
             "INSERT INTO tblRecept (titel, kategori, ingredienser, anvisningar) VALUES ('Pea soup', 1, 'Peas', 'Boil the peas.');")
         ReloadTree()
         main.txtSearchRecipes.Text = "peas"
-        KeyUp(main.txtSearchRecipes.TextBox, Keys.Enter)
+        Raise(main.txtSearchRecipes.TextBox, "OnKeyUp", New KeyEventArgs(Keys.Enter))
         main.treeViewSearch.SelectedNode = main.treeViewSearch.Nodes(0).Nodes(0).Nodes(0)
         Assert.True(WaitFor(Function() main.browserRecept.DocumentTitle = "Pea soup"))
         Assert.Contains("Boil the <font color=""#9d0a0e""><b>peas</b></font>.", main.browserRecept.DocumentText)
