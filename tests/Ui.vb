@@ -205,6 +205,11 @@ Public Module Ui
         Return objUserInfo
     End Function
 
+    ''' <summary>Waits until the page the program asked its web services for has been handled.</summary>
+    Public Function WaitForWeb() As Boolean
+        Return WaitFor(Function() iWebUpdaterStatus = 0)
+    End Function
+
     ''' <summary>Fills the recipe tree again, as F5 does.</summary>
     Public Sub ReloadTree()
         ListaKategorier()
