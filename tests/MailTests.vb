@@ -4,21 +4,9 @@ Public Class MailTests
 
     ''' <summary>Starts Debian's aiosmtpd on a free port of this machine, keeping each mail in a maildir.</summary>
     Private Shared Function StartSmtp(ByVal sMaildir As String, ByRef iPort As Integer) As Process
-        Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        l.Start()
-        iPort = CType(l.LocalEndpoint, Net.IPEndPoint).Port
-        l.Stop()
+        iPort = FreePort()
         Dim p As Process = Process.Start(New ProcessStartInfo("/usr/bin/python3", "-m aiosmtpd -n -l 127.0.0.1:" & iPort & " -c aiosmtpd.handlers.Mailbox " & sMaildir) With {.UseShellExecute = False})
-        Dim iPortFound As Integer = iPort
-        WaitFor(Function()
-                    Try
-                        Using c As New Net.Sockets.TcpClient("127.0.0.1", iPortFound)
-                            Return True
-                        End Using
-                    Catch ex As Exception
-                        Return False
-                    End Try
-                End Function)
+        WaitForPort(iPort)
         Return p
     End Function
 

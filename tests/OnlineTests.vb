@@ -12,21 +12,10 @@ Public Class OnlineTests
     ''' and points the program at it through http_proxy.
     ''' </summary>
     Private Sub StartVendor()
-        Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        l.Start()
-        Dim iPort As Integer = CType(l.LocalEndpoint, Net.IPEndPoint).Port
-        l.Stop()
+        Dim iPort As Integer = FreePort()
         sProxy = "http://127.0.0.1:" & iPort
         objVendor = Process.Start(New ProcessStartInfo("mono", "vendor-server.exe " & iPort & " """ & Path.Combine(Environment.GetEnvironmentVariable("HOME"), "vendor") & """") With {.UseShellExecute = False})
-        WaitFor(Function()
-                    Try
-                        Using c As New Net.Sockets.TcpClient("127.0.0.1", iPort)
-                            Return True
-                        End Using
-                    Catch ex As Exception
-                        Return False
-                    End Try
-                End Function)
+        WaitForPort(iPort)
         Environment.SetEnvironmentVariable("http_proxy", sProxy)
     End Sub
 
@@ -153,13 +142,7 @@ Public Class OnlineTests
         StartVendor()
         Dim main = StartProgram()
         Dim sBefore As String = File.ReadAllText(UserFile("images/star.jpg"))
-        Answer(Of frmRegister)(Sub(f)
-                                   f.txtMail.Text = "cook@example.org"
-                                   f.txtKey.Text = "ABCD-1234"
-                                   f.cmdRegister.PerformClick()
-                                   f.cmdCancel.PerformClick()
-                               End Sub)
-        main.menyRegistrera.PerformClick()
+        TryRegister(main)
         Assert.Contains("The registration failed. Please check your e-mail address and license key.", Messages)
         Assert.Equal(sBefore, File.ReadAllText(UserFile("images/star.jpg")))
     End Sub

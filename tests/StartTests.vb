@@ -69,14 +69,8 @@ Public Class StartTests
         Environment.SetEnvironmentVariable("http_proxy", "http://127.0.0.1:9")
         Dim main = StartProgram()
         Dim sBefore As String = File.ReadAllText(UserFile("images/star.jpg"))
-        Answer(Of frmRegister)(Sub(f)
-                                   f.txtMail.Text = "cook@example.org"
-                                   f.txtKey.Text = "ABCD-1234"
-                                   f.cmdRegister.PerformClick()
-                                   f.cmdCancel.PerformClick()
-                               End Sub)
         Assert.True(main.menyRegistrera.Available)
-        main.menyRegistrera.PerformClick()
+        TryRegister(main)
         Assert.Contains("The registration failed. Please check your e-mail address and license key.", Messages)
         Assert.Equal(sBefore, File.ReadAllText(UserFile("images/star.jpg")))
     End Sub

@@ -216,6 +216,38 @@ Public Module Ui
         SenasteRecepten(objUserInfo.NrLatestRecipes)
     End Sub
 
+    ''' <summary>A port of this machine that nothing listens on.</summary>
+    Public Function FreePort() As Integer
+        Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        l.Start()
+        FreePort = CType(l.LocalEndpoint, Net.IPEndPoint).Port
+        l.Stop()
+    End Function
+
+    ''' <summary>Waits until a server listens on the port of this machine.</summary>
+    Public Sub WaitForPort(ByVal iPort As Integer)
+        WaitFor(Function()
+                    Try
+                        Using c As New Net.Sockets.TcpClient("127.0.0.1", iPort)
+                            Return True
+                        End Using
+                    Catch ex As Exception
+                        Return False
+                    End Try
+                End Function)
+    End Sub
+
+    ''' <summary>Registers through the Register menu with an address and a key, then leaves the dialog.</summary>
+    Public Sub TryRegister(ByVal main As frmMain)
+        Answer(Of frmRegister)(Sub(f)
+                                   f.txtMail.Text = "cook@example.org"
+                                   f.txtKey.Text = "ABCD-1234"
+                                   f.cmdRegister.PerformClick()
+                                   f.cmdCancel.PerformClick()
+                               End Sub)
+        main.menyRegistrera.PerformClick()
+    End Sub
+
     ''' <summary>The path of a file under the user's cookbook folder.</summary>
     Public Function UserFile(ByVal sName As String) As String
         Return Path.Combine(Environment.GetEnvironmentVariable("HOME"), "Velvelix", "Cookbook", sName)
