@@ -170,7 +170,8 @@ Public Class CookbookTests
         AnswerMessage("Yes")
         main.btnDeleteRecipe.PerformClick()
         Assert.Equal("Do you really want to delete all the selected recipes?" & vbCrLf & "2 will be deleted.", Messages.Last())
-        Assert.Equal({"Fish stew"}, Enumerable.Range(0, 1).Select(Function(i) CStr(Query("SELECT titel FROM tblRecept;")(0, i))).ToArray())
+        Dim titles = Query("SELECT titel FROM tblRecept;")
+        Assert.Equal({"Fish stew"}, Enumerable.Range(0, titles.GetLength(1)).Select(Function(i) CStr(titles(0, i))).ToArray())
         Assert.Empty(main.treeViewSearch.Nodes(0).Nodes(0).Nodes)
         Assert.Equal({"Stews [1]"}, Names(main.treeViewRecept.Nodes(0).Nodes).Where(Function(n) Not n.StartsWith("Soups")).ToArray())
     End Sub

@@ -43,7 +43,7 @@ Public Class PlannerTests
         Assert.True(WaitFor(Function() main.browserRecept.DocumentTitle = "Pea soup"))
         GetType(frmMain).GetField("iHashCode", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(main, CLng(main.lstMatsedel3.GetHashCode()))
         Raise(main.lstMatsedel5, "OnDragDrop", Drop("Pea soup"))
-        Assert.Equal({dLast.AddDays(5).ToString("yyyy-MM-dd")}, Enumerable.Range(0, 1).Select(Function(i) CStr(Query("SELECT datum FROM tblMatsedel;")(0, i))).ToArray())
+        Assert.Equal(dLast.AddDays(5).ToString("yyyy-MM-dd"), Query("SELECT datum FROM tblMatsedel;")(0, 0))
         Assert.Equal(1, CInt(Query("SELECT Count(uid) FROM tblMatsedel;")(0, 0)))
         ' Show, then Remove.
         main.lstMatsedel5.SelectedIndex = 0

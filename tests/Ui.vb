@@ -35,7 +35,7 @@ Public Module Ui
         Return True
     End Function
 
-    Private Function Run(ByVal sFile As String, ByVal sArgs As String, ByVal sHome As String, ByVal iTimeout As Integer, Optional ByRef sOut As String = "") As Integer
+    Private Sub Run(ByVal sFile As String, ByVal sArgs As String, ByVal sHome As String, ByVal iTimeout As Integer, Optional ByRef sOut As String = "")
         Dim psi As New ProcessStartInfo(sFile, sArgs)
         Dim sbOut As New Text.StringBuilder
         psi.UseShellExecute = False
@@ -65,9 +65,8 @@ Public Module Ui
             SyncLock sbOut
                 sOut = sbOut.ToString()
             End SyncLock
-            Return If(p.HasExited, p.ExitCode, -1)
         End Using
-    End Function
+    End Sub
 
     ''' <summary>
     ''' Starts the program as it starts: frmMain as My.Forms makes it, the language asked on the
