@@ -10,7 +10,7 @@ bash src/bin/Release/install.sh
 port="${VENDOR_PORT:-18080}"
 mono stubs/vendor-server/bin/Release/net48/vendor-server.exe "$port" "$HOME/Velvelix/vendor" &
 trap 'kill $! 2> /dev/null' EXIT
-export MONO_IOMAP=all MONO_BROWSER_ENGINE=webkit http_proxy="http://127.0.0.1:$port"
+export MONO_IOMAP=all MONO_BROWSER_ENGINE=webkit http_proxy="http://127.0.0.1:$port" FONTCONFIG_FILE="$PWD/src/fonts.conf"
 cd src/bin/Release
 if [ -z "$DISPLAY" ]; then
   xvfb-run -a -s "-screen 0 1280x900x24" mono FennoZa.exe "$@"

@@ -144,7 +144,7 @@ Public Class frmErecept
                     strMessage &= "<table width=""90%"" cellpadding=""4"" cellspacing=""4"" border=""0"">" & vbNewLine
                     ' Line breaks become <br>. Other text goes into the HTML as typed, so tags in
                     ' the note act as markup.
-                    strMessage &= "<tr><td width=""100%"">" & Replace(.txtMeddelande.Text, vbNewLine, "<br>") & "</td></tr>" & vbNewLine
+                    strMessage &= "<tr><td width=""100%"">" & Replace(Replace(.txtMeddelande.Text, vbNewLine, vbLf), vbLf, "<br>") & "</td></tr>" & vbNewLine
                     strMessage &= "</table>" & vbNewLine
                     ' Only the first "<center>" is replaced. The note's markup starts with its own
                     ' "<center>", so the note sits inside the centered block, just above the

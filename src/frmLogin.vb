@@ -69,6 +69,10 @@ Public Class frmLogin
             sakaX(0) = (sakaX(0) - 1).ToString()
             My.Computer.FileSystem.WriteAllText(sUserPath & "\images\star.jpg", sakaX(0) & "|" & sakaX(1) & "|" & sakaX(2), False)
             frmMain.Enabled = True
+            ' Mono passes Enabled on to the main form's window only when it makes the window, and
+            ' frmMain's window was made disabled: its window is enabled here too.
+            Dim tXplatUI As Type = GetType(Form).Assembly.GetType("System.Windows.Forms.XplatUI")
+            If tXplatUI IsNot Nothing Then tXplatUI.GetMethod("EnableWindow", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).Invoke(Nothing, New Object() {frmMain.Handle, True})
             ' Set before Close so FormClosed does not exit the application once the user has
             ' chosen to continue.
             bLoad = True

@@ -82,12 +82,12 @@ Partial Public Class frmMain
 
     ''' <summary>
     ''' This handler sees keys from child controls only while KeyPreview is True. The search box
-    ''' turns it off while focused.
+    ''' turns it off while focused; keys typed into a tree label's edit box are left to the label.
     ''' </summary>
     Private Sub frmMain_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
         Select Case tabTree.SelectedIndex
             Case 0
-                If treeViewRecept.SelectedNode Is Nothing Then Exit Select
+                If treeViewRecept.SelectedNode Is Nothing OrElse treeViewRecept.SelectedNode.IsEditing Then Exit Select
                 Select Case Mid$(treeViewRecept.SelectedNode.Name, 1, 1)
                     Case "2", "4", "6"
                         If e.KeyCode >= Keys.D1 And e.KeyCode <= Keys.D5 Then
@@ -113,7 +113,7 @@ Partial Public Class frmMain
                         End If
                 End Select
             Case 1
-                If treeViewSearch.SelectedNode Is Nothing Then Exit Select
+                If treeViewSearch.SelectedNode Is Nothing OrElse treeViewSearch.SelectedNode.IsEditing Then Exit Select
                 Select Case Mid$(treeViewSearch.SelectedNode.Name, 1, 1)
                     Case "2", "4", "6"
                         If e.KeyCode >= Keys.D1 And e.KeyCode <= Keys.D5 Then

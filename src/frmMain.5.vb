@@ -295,6 +295,7 @@ Partial Public Class frmMain
             ' reloaded on every tick.
             .tmrTreeView.Enabled = False
             ListaKategorier()
+            SenasteRecepten(objUserInfo.NrLatestRecipes)
         End With
     End Sub
 

@@ -179,7 +179,7 @@ Partial Public Class frmMain
 
     Private Sub OptionToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OptionToolStripMenuItem.Click
         With Me
-            frmOptions.ShowDialog()
+            If frmOptions.ShowDialog() = Windows.Forms.DialogResult.Yes Then Application.Restart()
         End With
     End Sub
 

@@ -465,6 +465,8 @@ Partial Class frmMain
         Me.txtSearchRecipes.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.txtSearchRecipes.Name = "txtSearchRecipes"
         Me.txtSearchRecipes.Size = New System.Drawing.Size(150, 25)
+        ' Mono lays a tool strip's text box out at the width of its text: the box keeps its width.
+        Me.txtSearchRecipes.TextBox.MinimumSize = New System.Drawing.Size(150, 0)
         '
         'lblBetyg
         '

@@ -55,9 +55,11 @@ Public Class frmOptions
                     Case 1
                         sMessage = "FennoZa måste startas om för att ändringarna ska genomföras. Vill du starta om nu?"
                 End Select
-                ' Answering No keeps the program running with the new database already open.
+                ' Answering No keeps the program running with the new database already open. Yes
+                ' closes the dialog, and frmMain restarts the program once it has returned.
                 If MsgBox(sMessage, MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-                    Application.Restart()
+                    Me.DialogResult = System.Windows.Forms.DialogResult.Yes
+                    Exit Sub
                 End If
 
             End If

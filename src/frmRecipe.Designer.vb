@@ -293,7 +293,6 @@ Partial Class frmRecipe
         '
         'cmdSave
         '
-        Me.cmdSave.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.cmdSave.Location = New System.Drawing.Point(579, 587)
         Me.cmdSave.Name = "cmdSave"
         Me.cmdSave.Size = New System.Drawing.Size(75, 23)

@@ -287,6 +287,7 @@ Public Class frmRecipe
 
 
                         Call ListaKategorier()
+                        Call SenasteRecepten(objUserInfo.NrLatestRecipes)
                         Call VisaRecept(objExist(0, 0), False)
                         If .chkSubmit.CheckState = CheckState.Checked Then
                             Call SubmitRecept()
@@ -338,6 +339,7 @@ Public Class frmRecipe
                         If iReceptKategori <> arrKategori(.cmbKategorier.SelectedIndex) Then
                             'receptet var ändrat kategori
                             Call ListaKategorier()
+                            Call SenasteRecepten(objUserInfo.NrLatestRecipes)
                         End If
                         Call VisaRecept(iReceptUid, False)
                     End If

@@ -252,7 +252,7 @@ Module mdlFunctions
             End If
 
             If arrRecept(4, 0).ToString <> "" Then
-                sMessage = Replace(sMessage, "[ingredients]", Replace(arrRecept(4, 0), vbNewLine, "<br>"))
+                sMessage = Replace(sMessage, "[ingredients]", Replace(Replace(arrRecept(4, 0), vbNewLine, vbLf), vbLf, "<br>"))
 
                 If bMarkSearchWord = True Then
                     For bb = 0 To UBound(arrFind)
@@ -264,7 +264,7 @@ Module mdlFunctions
             End If
 
             If arrRecept(5, 0).ToString <> "" Then
-                sMessage = Replace(sMessage, "[instructions]", Replace(arrRecept(5, 0), vbNewLine, "<br>"))
+                sMessage = Replace(sMessage, "[instructions]", Replace(Replace(arrRecept(5, 0), vbNewLine, vbLf), vbLf, "<br>"))
 
                 If bMarkSearchWord = True Then
                     For cc = 0 To UBound(arrFind)
@@ -430,7 +430,9 @@ Module mdlFunctions
                                 If .treeViewSearch.Nodes(0).Nodes(i).Nodes(p).Checked = True Then
                                     'Check whether to delete from favorites or not
                                     If objRs.IsFavorit(Mid(.treeViewSearch.Nodes(0).Nodes(i).Nodes(p).Name, 2)) = True Then
-                                        .treeViewRecept.Nodes(1).Nodes(.treeViewRecept.Nodes(1).Nodes.IndexOfKey("4" & Mid(.treeViewSearch.Nodes(0).Nodes(i).Nodes(p).Name, 2))).Remove()
+                                        ' Favourites sit under their category's node, which goes once it is empty.
+                                        .treeViewRecept.Nodes(1).Nodes(.treeViewSearch.Nodes(0).Nodes(i).Name).Nodes.RemoveByKey("4" & Mid(.treeViewSearch.Nodes(0).Nodes(i).Nodes(p).Name, 2))
+                                        If .treeViewRecept.Nodes(1).Nodes(.treeViewSearch.Nodes(0).Nodes(i).Name).Nodes.Count = 0 Then .treeViewRecept.Nodes(1).Nodes.RemoveByKey(.treeViewSearch.Nodes(0).Nodes(i).Name)
                                     End If
                                     objRs.UpdateRecordset("DELETE FROM tblRecept WHERE uid=" & Mid(.treeViewSearch.Nodes(0).Nodes(i).Nodes(p).Name, 2) & ";")
                                     objRs.UpdateRecordset("DELETE FROM tblMatsedel WHERE recept=" & Mid(.treeViewSearch.Nodes(0).Nodes(i).Nodes(p).Name, 2) & ";")
@@ -486,13 +488,14 @@ Module mdlFunctions
                     If IsArray(arrKategori) Then
                         .treeViewRecept.Nodes(0).Nodes(.treeViewRecept.Nodes(0).Nodes.IndexOfKey("1" & arrDel(2))).Text = arrKategori(0, 0) & " [" & arrKategori(1, 0) & "]"
                         .treeViewRecept.Nodes(0).Nodes.Item("1" & arrDel(2)).Nodes("2" & arrDel(0)).Remove()
-                        If Mid(.treeViewRecept.SelectedNode.Parent.Name, 1, 1) = "3" Then
-                            .treeViewRecept.SelectedNode.Remove()
-                        ElseIf arrDel(1) = True Then
-                            .treeViewRecept.Nodes(1).Nodes(.treeViewRecept.Nodes(1).Nodes.IndexOfKey("4" & arrDel(0))).Remove()
-                        End If
                     Else
                         .treeViewRecept.Nodes(0).Nodes(.treeViewRecept.Nodes(0).Nodes.IndexOfKey("1" & arrDel(2))).Remove()
+                    End If
+                    ' Favourites sit under their category's node, which goes once it is empty. The tree
+                    ' is asked, as the favourite box may have changed since arrRecept was read.
+                    If .treeViewRecept.Nodes(1).Nodes.ContainsKey("1" & arrDel(2)) Then
+                        .treeViewRecept.Nodes(1).Nodes("1" & arrDel(2)).Nodes.RemoveByKey("4" & arrDel(0))
+                        If .treeViewRecept.Nodes(1).Nodes("1" & arrDel(2)).Nodes.Count = 0 Then .treeViewRecept.Nodes(1).Nodes.RemoveByKey("1" & arrDel(2))
                     End If
 
                     If .tabTree.SelectedIndex = 1 Then
@@ -806,6 +809,10 @@ Module mdlFunctions
                 Next
                 If Len(sTempQuery) >= 5 Then
                     sTempQuery = Mid(sTempQuery, 1, Len(sTempQuery) - 5)
+                Else
+                    ' Words under three letters are not searched for, so a text of only such words
+                    ' searches for nothing.
+                    Exit Sub
                 End If
 
                 Select Case .lblBetyg.Text

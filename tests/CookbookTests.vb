@@ -47,6 +47,16 @@ Public Class CookbookTests
     End Sub
 
     <Fact>
+    Public Sub NewRecipeOnNewDatabaseOffersStartingCategories()
+        If Isolated() Then Return
+        Dim main = StartProgram(bStartingCategories:=True)
+        main.btnNewRecipe.PerformClick()
+        Dim f = MyProject.Forms.frmRecipe
+        Assert.True(f.Visible)
+        Assert.Equal({"Baking", "Desserts", "Main courses", "Starters"}, f.cmbKategorier.Items.Cast(Of Object).Select(Function(o) CStr(o)).ToArray())
+    End Sub
+
+    <Fact>
     Public Sub NewRecipeIsCheckedThenSaved()
         If Isolated() Then Return
         Dim main = StartProgram()
@@ -80,6 +90,7 @@ Public Class CookbookTests
         Assert.Equal("true", Settings().NyttReceptUrlBugg)
         Assert.Equal({"Soups [1]"}, Names(main.treeViewRecept.Nodes(0).Nodes))
         Assert.Equal({"Pea soup"}, Names(main.treeViewRecept.Nodes(1).Nodes(0).Nodes))
+        Assert.Equal({"Pea soup"}, Names(main.treeViewRecept.Nodes(2).Nodes))
         Assert.True(WaitFor(Function() main.browserRecept.DocumentTitle = "Pea soup"))
         ' A second recipe of the same title is refused.
         main.btnNewRecipe.PerformClick()
@@ -90,6 +101,69 @@ Public Class CookbookTests
         f.txtInstructions.Text = "Boil."
         save("A recipe named 'Pea soup' already exists. Please choose another titel.")
         Assert.Equal(1, CInt(Query("SELECT Count(uid) FROM tblRecept;")(0, 0)))
+    End Sub
+
+    <Fact>
+    Public Sub NewRecipeFromMenuKeepsInputAfterAMessage()
+        If Isolated() Then Return
+        Dim main = StartProgram()
+        Sql("INSERT INTO tblKategorier (kategori) VALUES ('Soups');")
+        Dim bOpen As Boolean
+        Answer(Of frmRecipe)(Sub(f)
+                                 f.txtTitel.Text = "Pea soup"
+                                 AnswerMessage("OK")
+                                 f.cmdSave.PerformClick()
+                                 Pump()
+                                 bOpen = f.Visible AndAlso f.txtTitel.Text = "Pea soup"
+                                 f.cmdCancel.PerformClick()
+                             End Sub)
+        main.NewRecipeToolStripMenuItem.PerformClick()
+        Assert.Equal("Please choose a category for your new recipe.", Messages.Last())
+        Assert.True(bOpen)
+    End Sub
+
+    <Fact>
+    Public Sub DeletedFavouriteLeavesFavoritesAndTheProgramGoesOn()
+        If Isolated() Then Return
+        Dim main = StartProgram()
+        Seed()
+        Sql("INSERT INTO tblRecept (titel, kategori) VALUES ('Bean stew', 2);", "UPDATE tblRecept SET favorit=-1 WHERE uid IN (1, 3);")
+        ReloadTree()
+        ' Fish stew, a favourite, is the last recipe listed under the last category.
+        main.treeViewRecept.SelectedNode = main.treeViewRecept.Nodes(0).Nodes(1).Nodes(1)
+        AnswerMessage("Yes")
+        main.btnDeleteRecipe.PerformClick()
+        Assert.Equal({"Bean stew"}, Names(main.treeViewRecept.Nodes(0).Nodes(1).Nodes))
+        Assert.Equal({"Soups"}, Names(main.treeViewRecept.Nodes(1).Nodes))
+        ' Pea soup, deleted from Favorites, takes its category there along.
+        main.treeViewRecept.SelectedNode = main.treeViewRecept.Nodes(1).Nodes(0).Nodes(0)
+        AnswerMessage("Yes")
+        main.btnDeleteRecipe.PerformClick()
+        Assert.Empty(main.treeViewRecept.Nodes(1).Nodes)
+        Assert.Equal({"Tomato soup"}, Names(main.treeViewRecept.Nodes(0).Nodes(0).Nodes))
+        Assert.Equal(2, CInt(Query("SELECT Count(uid) FROM tblRecept;")(0, 0)))
+    End Sub
+
+    <Fact>
+    Public Sub KeysInALabelEditOnlyEditTheLabel()
+        If Isolated() Then Return
+        Dim main = StartProgram()
+        Seed()
+        main.chkWebRank.Checked = False
+        Dim pea As TreeNode = main.treeViewRecept.Nodes(0).Nodes(0).Nodes(0)
+        main.treeViewRecept.SelectedNode = pea
+        pea.BeginEdit()
+        Raise(main, "OnKeyUp", New KeyEventArgs(Keys.D5))
+        Raise(main, "OnKeyUp", New KeyEventArgs(Keys.Back))
+        pea.EndEdit(True)
+        Assert.Empty(Messages)
+        Assert.Equal(4, CInt(Query("SELECT rating FROM tblRecept WHERE uid=1;")(0, 0)))
+        ' The same keys on the tree rate and delete.
+        Raise(main, "OnKeyUp", New KeyEventArgs(Keys.D5))
+        Assert.Equal(5, CInt(Query("SELECT rating FROM tblRecept WHERE uid=1;")(0, 0)))
+        AnswerMessage("No")
+        Raise(main, "OnKeyUp", New KeyEventArgs(Keys.Back))
+        Assert.Equal("Are you sure you want to delete recipe Pea soup?", Messages.Last())
     End Sub
 
     <Fact>
@@ -164,6 +238,8 @@ Public Class CookbookTests
         If Isolated() Then Return
         Dim main = StartProgram()
         Seed()
+        Sql("UPDATE tblRecept SET favorit=-1 WHERE uid=1;")
+        ReloadTree()
         main.txtSearchRecipes.Text = "soup"
         main.cmdSearchRecipes.PerformClick()
         main.treeViewSearch.Nodes(0).Nodes(0).Checked = True
@@ -173,6 +249,7 @@ Public Class CookbookTests
         Dim titles = Query("SELECT titel FROM tblRecept;")
         Assert.Equal({"Fish stew"}, Enumerable.Range(0, titles.GetLength(1)).Select(Function(i) CStr(titles(0, i))).ToArray())
         Assert.Empty(main.treeViewSearch.Nodes(0).Nodes(0).Nodes)
+        Assert.Empty(main.treeViewRecept.Nodes(1).Nodes)
         Assert.Equal({"Stews [1]"}, Names(main.treeViewRecept.Nodes(0).Nodes).Where(Function(n) Not n.StartsWith("Soups")).ToArray())
     End Sub
 
@@ -229,6 +306,9 @@ Public Class CookbookTests
         Assert.Equal("Found 2 recipes", main.lblSearchResult.Text)
         Assert.Equal(1, main.tabTree.SelectedIndex)
         Assert.Equal({"Soups/Pea soup"}, search("soup and peas", 0))
+        ' A text of only words under three letters searches nothing, as a short text does.
+        Assert.Equal({"Soups/Pea soup"}, search("so up", 0))
+        Assert.Equal({"Soups/Pea soup"}, search("so", 3))
         Assert.Equal({"Soups/Pea soup", "Soups/Tomato soup"}, search("boil+so", 0))
         Assert.Equal({"Soups/Pea soup"}, search("soup", 3))
         main.lblBetyg.PerformClick()

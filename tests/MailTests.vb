@@ -37,8 +37,12 @@ Public Class MailTests
             Raise(f.lblShowHide, "OnClick", EventArgs.Empty)
             Assert.True(f.cmdSend.Enabled)
             Assert.DoesNotContain("secret", File.ReadAllText(UserFile("erecept.dat")))
+            f.txtMeddelande.Text = "Try this!" & vbLf & "Really."
+            ' A message box first: the subject is still the recipe's title.
+            f.cmdSend.PerformClick()
+            Assert.Equal("Please enter an valid emailadress.", Messages.Last())
+            Pump()
             f.txtToEpost.Text = "friend@example.org"
-            f.txtMeddelande.Text = "Try this!"
             f.cmdSend.PerformClick()
             Assert.True(f.IsDisposed, f.lblStatus.Text)
             Assert.True(f.IsDisposed)
@@ -47,7 +51,7 @@ Public Class MailTests
             smtp.Kill()
             Assert.Contains("Subject: Pea soup", sMail)
             Assert.Contains("To: friend@example.org", sMail)
-            Assert.Contains("<tr><td width=""100%"">Try this!</td></tr>", sMail)
+            Assert.Contains("<tr><td width=""100%"">Try this!<br>Really.</td></tr>", sMail)
             Assert.Contains("This recipe was sent with", sMail)
             Assert.DoesNotContain("star.gif", sMail)
             ' The settings come back, the password unprotected, when the dialog opens again.

@@ -21,6 +21,9 @@ Public Class PlannerTests
         ReloadTree()
         main.btnShowKalender.PerformClick()
         Assert.True(main.pnlKalender.Visible)
+        ' The calendar shows whole: its month arrows and every day lie inside it.
+        Dim rKalender As Drawing.Rectangle = main.objKalender.RectangleToScreen(main.objKalender.ClientRectangle)
+        Assert.All(FindAll(Of Label)(main.objKalender).Where(Function(l) l.Visible), Sub(l) Assert.True(rKalender.Contains(l.RectangleToScreen(l.ClientRectangle)), l.Name))
         ' To the last day of next month, where the day lists run into the month after.
         Dim dLast As Date = New Date(Date.Today.Year, Date.Today.Month, 1).AddMonths(2).AddDays(-1)
         Raise(main.objKalender.lblNextMonth, "OnClick", EventArgs.Empty)
@@ -114,12 +117,12 @@ Public Class PlannerTests
         Dim db As New ADODB.Connection
         db.Open("Data Source=" & UserFile("main.rcp"))
         db.Execute("INSERT INTO tblKategorier (kategori) VALUES ('Soppor');")
-        db.Execute("INSERT INTO tblRecept (titel, kategori) VALUES ('Ärtsoppa', 1);")
-        db.Execute("INSERT INTO tblRecept (titel, kategori) VALUES ('Fisksoppa', 1);")
+        db.Execute("INSERT INTO tblRecept (titel, kategori) SELECT 'Ärtsoppa', uid FROM tblKategorier WHERE kategori='Soppor';")
+        db.Execute("INSERT INTO tblRecept (titel, kategori) SELECT 'Fisksoppa', uid FROM tblKategorier WHERE kategori='Soppor';")
         db.Close()
         File.WriteAllText(UserFile("userinfo.dat"), "<lastselectedrootnode>0</lastselectedrootnode><lastselectedkategori>0</lastselectedkategori><lastselectedrecept>1</lastselectedrecept>" &
                           "<databaspath>" & Environment.GetEnvironmentVariable("HOME") & "\Velvelix\Cookbook\main.rcp</databaspath><sprak>1</sprak><winmaximized>2</winmaximized>")
-        Dim main = StartProgram()
+        Dim main = StartProgram(bStartingCategories:=True)
         Assert.DoesNotContain("frmSprak", Shown)
         Assert.Equal("Kokböcker", main.treeViewRecept.Nodes(0).Text)
         Assert.Equal("Ärtsoppa", main.treeViewRecept.SelectedNode.Text)

@@ -10,6 +10,8 @@ Public Class StartTests
         Assert.Equal(New String() {"frmSprak", "frmLogin"}, Shown.Where(Function(s) s <> "frmMain").ToArray())
         Assert.Equal(New String() {"Cookbooks", "Favorites", "Latest recipes"}, main.treeViewRecept.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray())
         Assert.Equal("Number of recipes in your database: 0", main.lblAntalRecept.Text)
+        ' The search box is laid out at its designer width, which Mono would make its text's.
+        Assert.Equal(150, main.txtSearchRecipes.Bounds.Width)
     End Sub
 
     <Fact>

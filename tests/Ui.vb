@@ -71,8 +71,10 @@ Public Module Ui
     ''' <summary>
     ''' Starts the program as it starts: frmMain as My.Forms makes it, the language asked on the
     ''' first run (English unless sSprak says otherwise), then the trial dialog passed with OK.
+    ''' The installed starting categories go unless asked for, so that a test's own categories
+    ''' count from uid 1.
     ''' </summary>
-    Public Function StartProgram(Optional ByVal iSprak As Integer = 0, Optional ByVal bPassTrial As Boolean = True) As frmMain
+    Public Function StartProgram(Optional ByVal iSprak As Integer = 0, Optional ByVal bPassTrial As Boolean = True, Optional ByVal bStartingCategories As Boolean = False) As frmMain
         ' The test's thread becomes the program's UI thread, as Application.Run makes it.
         Threading.SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
         tmrAnswer = New Timer With {.Interval = 50, .Enabled = True}
@@ -86,6 +88,7 @@ Public Module Ui
         Pump(100)
         If bPassTrial AndAlso MyProject.Forms.frmLogin.Visible Then MyProject.Forms.frmLogin.cmdOk.PerformClick()
         Pump()
+        If bPassTrial AndAlso Not bStartingCategories Then Sql("DELETE FROM tblKategorier;", "DELETE FROM sqlite_sequence WHERE name='tblKategorier';")
         Return main
     End Function
 

@@ -7,7 +7,7 @@ Public Class ViewTests
         If Isolated() Then Return
         Dim main = StartProgram()
         Sql("INSERT INTO tblKategorier (kategori) VALUES ('Soups');",
-            "INSERT INTO tblRecept (titel, kategori, portioner, tid, ingredienser, anvisningar, rating, webrating, epost, anvnamn, hemsida) VALUES ('Pea soup', 1, '4', '', 'Peas" & vbNewLine & "Water', 'Boil.', 2, 3, 'cook@example.org', 'Anna', 'http://soup.example');")
+            "INSERT INTO tblRecept (titel, kategori, portioner, tid, ingredienser, anvisningar, rating, webrating, epost, anvnamn, hemsida) VALUES ('Pea soup', 1, '4', '', 'Peas" & vbNewLine & "Water', 'Boil." & vbLf & "Serve.', 2, 3, 'cook@example.org', 'Anna', 'http://soup.example');")
         ReloadTree()
         main.treeViewRecept.SelectedNode = main.treeViewRecept.Nodes(0).Nodes(0).Nodes(0)
         Assert.True(WaitFor(Function() main.browserRecept.DocumentTitle = "Pea soup"))
@@ -15,6 +15,8 @@ Public Class ViewTests
         Assert.Contains("Servings: 4", sPage)
         Assert.Contains("Time: N/A", sPage)
         Assert.Contains("Peas<br>Water", sPage)
+        ' Mono's text boxes break lines with LF alone.
+        Assert.Contains("Boil.<br>Serve.", sPage)
         Assert.Equal(5, Text.RegularExpressions.Regex.Matches(sPage, "star.gif").Count)
         Assert.DoesNotContain("[picture]", sPage)
         Assert.DoesNotContain("<img src=", sPage)

@@ -3,7 +3,7 @@
 set -e
 cd "$(dirname "$0")/.."
 dotnet build tests/FennoZa.Tests.vbproj -c Release -nologo -v q
-export MONO_IOMAP=all MONO_BROWSER_ENGINE=webkit
+export MONO_IOMAP=all MONO_BROWSER_ENGINE=webkit FONTCONFIG_FILE="$PWD/src/fonts.conf"
 cd tests/bin/Release
 if [ -z "$DISPLAY" ]; then
   # A display with a window manager, which maximizes windows as a desktop does.

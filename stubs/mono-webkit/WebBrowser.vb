@@ -3,7 +3,9 @@
 ' It draws nothing. It keeps the current page as text: DocumentText sets and reads it, a URL is
 ' fetched over HTTP through WebClient (so http_proxy applies), a failed request gives an error
 ' page, and a page whose body submits its form on load is posted and the answer loaded. After
-' each page the control's DocumentCompleted is raised on its UI thread, as a browser does.
+' each page the control's DocumentCompleted is raised on its UI thread, as a browser does; a
+' reload (Mono's WebBrowser asks for one whenever the control is enabled again) loads the page
+' shown again, unless a page is still being fetched.
 Imports System.Collections.Generic
 Imports System.Collections.Specialized
 Imports System.Net
@@ -44,6 +46,8 @@ Namespace Mono.WebKit
         Implements IRemotingTypeInfo
 
         Friend sPage As String = ""
+        Friend sPageUri As String = "about:blank"
+        Private iFetching As Integer
         Private objControl As Control
         Private ReadOnly dictEvents As New Dictionary(Of String, [Delegate])
 
@@ -105,10 +109,15 @@ Namespace Mono.WebKit
             If dictEvents.ContainsKey(sEvent) AndAlso dictEvents(sEvent) IsNot Nothing Then dictEvents(sEvent).DynamicInvoke(GetTransparentProxy(), e)
         End Sub
 
-        ''' <summary>Makes the text the page and tells the control it has loaded, on its UI thread.</summary>
+        ''' <summary>
+        ''' Makes the text the page (Nothing: the page shown, loaded again) and tells the control it
+        ''' has loaded, on its UI thread.
+        ''' </summary>
         Friend Sub Show(ByVal sHtml As String, ByVal sUri As String)
             Dim show As Action = Sub()
+                                     If sHtml Is Nothing Then sHtml = sPage : sUri = sPageUri
                                      sPage = sHtml
+                                     sPageUri = sUri
                                      Raise("LoadStarted", New LoadStartedEventArgs(sUri, ""))
                                      Raise("LoadCommited", New LoadCommitedEventArgs(sUri))
                                      Raise("LoadFinished", New LoadFinishedEventArgs(sUri))
@@ -119,6 +128,7 @@ Namespace Mono.WebKit
 
         ''' <summary>Fetches the URL (or posts the values to it) away from the UI thread.</summary>
         Friend Sub Fetch(ByVal sUrl As String, Optional ByVal values As NameValueCollection = Nothing)
+            Threading.Interlocked.Increment(iFetching)
             Threading.ThreadPool.QueueUserWorkItem(Sub()
                                                        Dim sHtml As String
                                                        Try
@@ -132,6 +142,7 @@ Namespace Mono.WebKit
                                                        Catch ex As System.Exception
                                                            sHtml = "<html><head><title>Navigation failed</title></head><body>" & WebUtility.HtmlEncode(ex.Message) & "</body></html>"
                                                        End Try
+                                                       Threading.Interlocked.Decrement(iFetching)
                                                        Show(sHtml, sUrl)
                                                    End Sub)
         End Sub
@@ -145,6 +156,11 @@ Namespace Mono.WebKit
                 If m.Groups(1).Success Then values.Add(m.Groups(1).Value, WebUtility.HtmlDecode(m.Groups(2).Value)) Else values.Add(m.Groups(3).Value, WebUtility.HtmlDecode(m.Groups(4).Value))
             Next
             Fetch(New Uri(New Uri(If(sUri.StartsWith("http"), sUri, "http://localhost/")), form.Groups(1).Value).ToString(), values)
+        End Sub
+
+        ''' <summary>Loads the page shown again, as a browser's reload does; a fetch under way is left to finish.</summary>
+        Friend Sub Reload()
+            If iFetching = 0 Then Show(Nothing, Nothing)
         End Sub
 
         Friend ReadOnly Property Title() As String
@@ -182,6 +198,8 @@ Namespace Mono.WebKit
                     ret = objEngine.Title
                 Case "Go"
                     If TypeOf m.Args(0) Is String Then objEngine.Fetch(CStr(m.Args(0)))
+                Case "Reload"
+                    objEngine.Reload()
                 Case Else
                     ret = EmptyValue(m)
             End Select
