@@ -12,8 +12,11 @@ mono stubs/vendor-server/bin/Release/net48/vendor-server.exe "$port" "$HOME/Velv
 trap 'kill $! 2> /dev/null' EXIT
 export MONO_IOMAP=all MONO_BROWSER_ENGINE=webkit http_proxy="http://127.0.0.1:$port" FONTCONFIG_FILE="$PWD/src/fonts.conf"
 cd src/bin/Release
+# The restart that Options asks for ends this process and starts the program anew: the display and
+# the stand-in stay until that one has ended too.
+run='mono FennoZa.exe "$@"; while pgrep -f "^[^ ]*mono[^ ]* [^ ]*FennoZa\.exe" > /dev/null; do sleep 1; done'
 if [ -z "$DISPLAY" ]; then
-  xvfb-run -a -s "-screen 0 1280x900x24" mono FennoZa.exe "$@"
+  xvfb-run -a -s "-screen 0 1280x900x24" bash -c "$run" bash "$@"
 else
-  mono FennoZa.exe "$@"
+  bash -c "$run" bash "$@"
 fi
