@@ -430,9 +430,7 @@ Module mdlFunctions
                                 If .treeViewSearch.Nodes(0).Nodes(i).Nodes(p).Checked = True Then
                                     'Check whether to delete from favorites or not
                                     If objRs.IsFavorit(Mid(.treeViewSearch.Nodes(0).Nodes(i).Nodes(p).Name, 2)) = True Then
-                                        ' Favourites sit under their category's node, which goes once it is empty.
-                                        .treeViewRecept.Nodes(1).Nodes(.treeViewSearch.Nodes(0).Nodes(i).Name).Nodes.RemoveByKey("4" & Mid(.treeViewSearch.Nodes(0).Nodes(i).Nodes(p).Name, 2))
-                                        If .treeViewRecept.Nodes(1).Nodes(.treeViewSearch.Nodes(0).Nodes(i).Name).Nodes.Count = 0 Then .treeViewRecept.Nodes(1).Nodes.RemoveByKey(.treeViewSearch.Nodes(0).Nodes(i).Name)
+                                        RaderaFavorit(.treeViewSearch.Nodes(0).Nodes(i).Name, "4" & Mid(.treeViewSearch.Nodes(0).Nodes(i).Nodes(p).Name, 2))
                                     End If
                                     objRs.UpdateRecordset("DELETE FROM tblRecept WHERE uid=" & Mid(.treeViewSearch.Nodes(0).Nodes(i).Nodes(p).Name, 2) & ";")
                                     objRs.UpdateRecordset("DELETE FROM tblMatsedel WHERE recept=" & Mid(.treeViewSearch.Nodes(0).Nodes(i).Nodes(p).Name, 2) & ";")
@@ -459,6 +457,19 @@ Module mdlFunctions
 
     End Sub
 
+
+    ''' <summary>
+    ''' Takes a recipe's node out of Favorites, where it sits under its category's node, and that
+    ''' node too once it is empty.
+    ''' </summary>
+    Sub RaderaFavorit(ByVal sKategoriKey As String, ByVal sReceptKey As String)
+        With frmMain.treeViewRecept.Nodes(1).Nodes
+            If .ContainsKey(sKategoriKey) Then
+                .Item(sKategoriKey).Nodes.RemoveByKey(sReceptKey)
+                If .Item(sKategoriKey).Nodes.Count = 0 Then .RemoveByKey(sKategoriKey)
+            End If
+        End With
+    End Sub
 
     Sub RaderaRecept()
         Dim sMessage As String = ""
@@ -491,12 +502,8 @@ Module mdlFunctions
                     Else
                         .treeViewRecept.Nodes(0).Nodes(.treeViewRecept.Nodes(0).Nodes.IndexOfKey("1" & arrDel(2))).Remove()
                     End If
-                    ' Favourites sit under their category's node, which goes once it is empty. The tree
-                    ' is asked, as the favourite box may have changed since arrRecept was read.
-                    If .treeViewRecept.Nodes(1).Nodes.ContainsKey("1" & arrDel(2)) Then
-                        .treeViewRecept.Nodes(1).Nodes("1" & arrDel(2)).Nodes.RemoveByKey("4" & arrDel(0))
-                        If .treeViewRecept.Nodes(1).Nodes("1" & arrDel(2)).Nodes.Count = 0 Then .treeViewRecept.Nodes(1).Nodes.RemoveByKey("1" & arrDel(2))
-                    End If
+                    ' The tree is asked, not arrRecept: the favourite box may have changed since it was read.
+                    RaderaFavorit("1" & arrDel(2), "4" & arrDel(0))
 
                     If .tabTree.SelectedIndex = 1 Then
                         .treeViewSearch.SelectedNode.Remove()

@@ -46,7 +46,7 @@ Namespace Mono.WebKit
         Implements IRemotingTypeInfo
 
         Friend sPage As String = ""
-        Friend sPageUri As String = "about:blank"
+        Private sPageUri As String = "about:blank"
         Private iFetching As Integer
         Private objControl As Control
         Private ReadOnly dictEvents As New Dictionary(Of String, [Delegate])
