@@ -128,9 +128,10 @@ Public Module Ui
                 End If
             Next
             ' One nobody answers is closed, so that a test fails on its assertions instead of hanging.
+            ' Not by Close: Mono ignores it while another modal form is still the active one.
             If bNote AndAlso Not lstHandled.Contains(f) Then
                 lstHandled.Add(f)
-                f.BeginInvoke(New Action(Sub() f.Close()))
+                f.BeginInvoke(New Action(Sub() f.DialogResult = DialogResult.Cancel))
             End If
         Next
     End Sub
