@@ -264,10 +264,9 @@ Partial Public Class frmMain
                         treeViewRecept.Nodes.Item(1).Nodes.Item("1" & arrRecept(10, 0)).Nodes.Add("4" & arrRecept(0, 0), arrRecept(1, 0), 1, 1)
                     End If
                 Case CheckState.Unchecked
-                    treeViewRecept.Nodes.Item(1).Nodes.Item("1" & arrRecept(10, 0)).Nodes.RemoveByKey("4" & arrRecept(0, 0))
                     ' An empty category node is removed so the favourites list shows no empty
                     ' categories.
-                    If treeViewRecept.Nodes.Item(1).Nodes.Item("1" & arrRecept(10, 0)).nodes.count = 0 Then treeViewRecept.Nodes.Item(1).Nodes.RemoveByKey("1" & arrRecept(10, 0))
+                    RaderaFavorit("1" & arrRecept(10, 0), "4" & arrRecept(0, 0))
             End Select
         End If
     End Sub
