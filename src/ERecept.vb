@@ -39,7 +39,7 @@ Public Class ERecept
         sa = Split(My.Computer.FileSystem.ReadAllText(sUserPath & "\erecept.dat"), "|")
         If IsArray(sa) Then
           .SmtpServer = sa(0)
-          .Port = Convert.ToInt16(sa(1))
+          .Port = Convert.ToInt32(sa(1))
           .From = sa(2)
           .Namn = sa(3)
           .User = sa(4)

@@ -73,9 +73,9 @@ Public Class frmErecept
                 Case 0  '// Save settings
                     objErecept.From = DoEscape(.txtMail.Text)
                     objErecept.SmtpServer = DoEscape(.txtSmtp.Text)
-                    ' If the port is not numeric, From and SmtpServer are already changed in
-                    ' memory. Nothing is saved, and the settings panel stays open.
-                    If IsNumeric(.txtPort.Text) = True Then
+                    ' If the port is not a number from 0 to 65535, From and SmtpServer are already
+                    ' changed in memory. Nothing is saved, and the settings panel stays open.
+                    If IsNumeric(.txtPort.Text) = True AndAlso CDbl(.txtPort.Text) >= 0 AndAlso CDbl(.txtPort.Text) <= 65535 Then
                         objErecept.Port = CInt(DoEscape(.txtPort.Text))
                     Else
                         Select Case objUserInfo.Sprak

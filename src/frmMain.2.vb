@@ -291,18 +291,19 @@ Partial Public Class frmMain
                 If e.Label <> Nothing And e.Label <> "" Then
                     iUid = CInt(Mid(e.Node.Name, 2))
                     iNamn = DoEscape(e.Label)
-                    iKat = treeViewRecept.SelectedNode.Text
-                    iAntalNoder = treeViewRecept.SelectedNode.GetNodeCount(True)
+                    ' The category's node under Cookbooks, whichever tree the edited node is in.
+                    iKat = treeViewRecept.Nodes(0).Nodes(e.Node.Name).Text
+                    iAntalNoder = treeViewRecept.Nodes(0).Nodes(e.Node.Name).GetNodeCount(True)
 
                     ' Ta bort eventuell nod count i kategorinamnen
-                    iIndex = InStr(iNamn, "[", CompareMethod.Text)
+                    iIndex = InStr(iNamn, " [", CompareMethod.Text)
                     If iIndex > 0 Then
-                        iNamn = Mid(iNamn, 1, iIndex - 2)
+                        iNamn = Mid(iNamn, 1, iIndex - 1)
                     End If
 
-                    iIndex = InStr(iKat, "[", CompareMethod.Text)
+                    iIndex = InStr(iKat, " [", CompareMethod.Text)
                     If iIndex > 0 Then
-                        iKat = Mid(iKat, 1, iIndex - 2)
+                        iKat = Mid(iKat, 1, iIndex - 1)
                     End If
 
                     If LCase(iNamn) = LCase(iKat) Then
@@ -315,7 +316,7 @@ Partial Public Class frmMain
                     If Not IsArray(arrKategori) Then
                         ' Namnet är tillgängligt
                         objRs.UpdateRecordset("UPDATE tblKategorier SET kategori='" & iNamn & "' WHERE uid=" & iUid & ";")
-                        treeViewRecept.SelectedNode.Text = iNamn & " [" & CStr(iAntalNoder) & "]"
+                        treeViewRecept.Nodes(0).Nodes(e.Node.Name).Text = iNamn & " [" & CStr(iAntalNoder) & "]"
                     Else
                         ' Namnet är upptaget
                         Select Case objUserInfo.Sprak

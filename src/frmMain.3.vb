@@ -25,9 +25,8 @@ Partial Public Class frmMain
                 picStar3.Enabled = True
                 picStar4.Enabled = True
                 picStar5.Enabled = True
-                ' A recipe node must have a parent whose name starts with a digit; otherwise
-                ' Parent is Nothing or CInt throws.
-                objUserInfo.LastSelectedKategori = CInt(Mid(e.Node.Parent.Name, 1, 1))
+                ' A recipe node always has a parent: its category, or Latest recipes.
+                objUserInfo.LastSelectedKategori = e.Node.Parent.Index
 
                 ' The active tab picks the second argument of VisaRecept. Any tab other than 0 or
                 ' 1 enables the controls but shows no recipe.

@@ -28,7 +28,7 @@ Partial Public Class frmMain
             datum = DateAdd(DateInterval.Day, CDbl(Mid$(objSender.Name, Len(objSender.Name), 1)), datum)
             ' The old row is found by the selected entry's date (element 3) and recipe uid
             ' (element 2). It is deleted before the same recipe is inserted under the new day.
-            objRs.UpdateRecordset("DELETE FROM tblMatsedel WHERE datum=#" & arrSelectedMatsedel(3) & "# AND recept=" & arrSelectedMatsedel(2) & ";")
+            objRs.UpdateRecordset("DELETE FROM tblMatsedel WHERE datum=#" & Format(arrSelectedMatsedel(3), "yyyy-MM-dd") & "# AND recept=" & arrSelectedMatsedel(2) & ";")
             objRs.UpdateRecordset("INSERT INTO tblMatsedel (recept, datum) VALUES (" & arrSelectedMatsedel(2) & ", '" & Year(datum) & "-" & Month(datum) & "-" & DateAndTime.Day(datum) & "');")
 
             cmdShowRecept.Enabled = False
@@ -79,7 +79,7 @@ Partial Public Class frmMain
             objLstBox(i).Items.Clear()
 
             ' The query runs once per day, because datum advances at the end of each pass.
-            objRecordSet = objRs.GetRecordset("SELECT tblRecept.titel, tblRecept.uid FROM tblMatsedel INNER JOIN tblRecept ON tblMatsedel.recept = tblRecept.uid WHERE (((tblMatsedel.datum)=#" & datum & "#));")
+            objRecordSet = objRs.GetRecordset("SELECT tblRecept.titel, tblRecept.uid FROM tblMatsedel INNER JOIN tblRecept ON tblMatsedel.recept = tblRecept.uid WHERE (((tblMatsedel.datum)=#" & Format(datum, "yyyy-MM-dd") & "#));")
             If IsArray(objRecordSet) Then
                 For j = 0 To UBound(objRecordSet, 2)
                     objLstBox(i).Items.Add(objRecordSet(0, j))
@@ -92,12 +92,12 @@ Partial Public Class frmMain
             ' 31 becomes 2/1 and Dec 31 becomes 1/1 of the next year.
             If DateAndTime.Day(datum) = System.DateTime.DaysInMonth(Year(datum), Month(datum)) Then
                 If Month(datum) + 1 = 13 Then
-                    datum = "#1/1/" & Year(datum) + 1 & "#"
+                    datum = DateSerial(Year(datum) + 1, 1, 1)
                 Else
-                    datum = "#" & Month(datum) + 1 & "/1/" & Year(datum) & "#"
+                    datum = DateSerial(Year(datum), Month(datum) + 1, 1)
                 End If
             Else
-                datum = "#" & Month(datum) & "/" & DateAndTime.Day(datum) + 1 & "/" & Year(datum) & "#"
+                datum = DateSerial(Year(datum), Month(datum), DateAndTime.Day(datum) + 1)
             End If
 
         Next i
@@ -318,7 +318,7 @@ Partial Public Class frmMain
             End Select
 
             sUrl = "http://www.cookbook-updates.example/cookbook/_subs/getrecipes.asp?what=getrecipes" & _
-            "&lastid=" & CStr(objUserInfo.LastReceptUpdate) & "&anvmail=" & objUserInfo.AnvMail & "&lang=" & CStr(objUserInfo.Sprak)
+            "&lastid=" & CStr(objUserInfo.LastReceptUpdate) & "&anvmail=" & Uri.EscapeDataString(objUserInfo.AnvMail) & "&lang=" & CStr(objUserInfo.Sprak)
 
             .browserUpdater.Navigate(sUrl)
         End With

@@ -119,7 +119,7 @@ Partial Public Class frmMain
                     Case 5
                         If .browserUpdater.DocumentTitle = "#Latest version#" Then
                             'Check version number for latest version
-                            currentVersion = My.Application.Info.Version.Major & My.Application.Info.Version.Minor & My.Application.Info.Version.MinorRevision
+                            currentVersion = My.Application.Info.Version.Major & My.Application.Info.Version.Minor & My.Application.Info.Version.Build
                             sDocumentText = .browserUpdater.DocumentText
                             sTagAvsluta = ""
                             'Check if the latest version is actually latest
@@ -258,7 +258,7 @@ Partial Public Class frmMain
             ' Quotes in the title are doubled so it stays inside the SQL string literal. The row
             ' is found by date and title, so only the first matching entry for that day is
             ' deleted.
-            arr = objRs.GetRecordset("SELECT tblMatsedel.uid FROM tblRecept INNER JOIN tblMatsedel ON tblRecept.uid = tblMatsedel.recept WHERE (((tblMatsedel.datum)=#" & dDate & "#) AND ((tblRecept.titel)='" & Replace(CStr(objLstBox(arrSelectedMatsedel(0)).Items(arrSelectedMatsedel(1))), "'", "''") & "'));")
+            arr = objRs.GetRecordset("SELECT tblMatsedel.uid FROM tblRecept INNER JOIN tblMatsedel ON tblRecept.uid = tblMatsedel.recept WHERE (((tblMatsedel.datum)=#" & Format(dDate, "yyyy-MM-dd") & "#) AND ((tblRecept.titel)='" & Replace(CStr(objLstBox(arrSelectedMatsedel(0)).Items(arrSelectedMatsedel(1))), "'", "''") & "'));")
             If IsArray(arr) Then
                 objRs.UpdateRecordset("DELETE FROM tblMatsedel WHERE uid=" & arr(0, 0) & ";")
             End If
@@ -289,7 +289,7 @@ Partial Public Class frmMain
                     End If
                 Next
                 dDate = DateAdd(DateInterval.Day, iDayName, dDate)
-                arr = objRs.GetRecordset("SELECT tblMatsedel.recept FROM tblRecept INNER JOIN tblMatsedel ON tblRecept.uid = tblMatsedel.recept WHERE (((tblMatsedel.datum)=#" & dDate & "#) AND ((tblRecept.titel)='" & Replace(CStr(objLB.SelectedItem), "'", "''") & "'));")
+                arr = objRs.GetRecordset("SELECT tblMatsedel.recept FROM tblRecept INNER JOIN tblMatsedel ON tblRecept.uid = tblMatsedel.recept WHERE (((tblMatsedel.datum)=#" & Format(dDate, "yyyy-MM-dd") & "#) AND ((tblRecept.titel)='" & Replace(CStr(objLB.SelectedItem), "'", "''") & "'));")
                 If IsArray(arr) Then
                     .cmdRemoveFromMatsedel.Enabled = True
                     .cmdShowRecept.Enabled = True
@@ -327,7 +327,7 @@ Partial Public Class frmMain
             ' the stored day list.
             iDay = CInt(Mid(objLstBox(arrSelectedMatsedel(0)).Name, Len(objLstBox(arrSelectedMatsedel(0)).Name), 1))
             dDate = DateAdd(DateInterval.Day, iDay, dDate)
-            arr = objRs.GetRecordset("SELECT tblMatsedel.recept FROM tblRecept INNER JOIN tblMatsedel ON tblRecept.uid = tblMatsedel.recept WHERE (((tblMatsedel.datum)=#" & dDate & "#) AND ((tblRecept.titel)='" & Replace(CStr(objLstBox(arrSelectedMatsedel(0)).SelectedItem), "'", "''") & "'));")
+            arr = objRs.GetRecordset("SELECT tblMatsedel.recept FROM tblRecept INNER JOIN tblMatsedel ON tblRecept.uid = tblMatsedel.recept WHERE (((tblMatsedel.datum)=#" & Format(dDate, "yyyy-MM-dd") & "#) AND ((tblRecept.titel)='" & Replace(CStr(objLstBox(arrSelectedMatsedel(0)).SelectedItem), "'", "''") & "'));")
             If IsArray(arr) Then
                 .btnShowKalender.CheckState = CheckState.Unchecked
                 VisaRecept(CInt(arr(0, 0)), False)

@@ -2,9 +2,9 @@ Public Class frmOptions
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOk.Click
         With Me
-            ' An empty box passes this check. A non-numeric entry shows a message in the current
-            ' language and keeps the dialog open with focus on the box.
-            If txtNrLatestRecept.Text <> "" And Not IsNumeric(txtNrLatestRecept.Text) Then
+            ' An empty or non-numeric entry shows a message in the current language and keeps the
+            ' dialog open with focus on the box.
+            If Not IsNumeric(txtNrLatestRecept.Text) Then
                 Select Case objUserInfo.Sprak
                     Case 0
                         MsgBox("The value entered must be numeric.")
@@ -32,12 +32,13 @@ Public Class frmOptions
                     Case 0
                         objUserInfo.DatabasPath = sUserPath & "\main.rcp"
                     Case 1
-                        ' If the Swedish file is missing, DatabasPath keeps its old value and only
-                        ' the download dialog is shown.
+                        ' If the Swedish file is missing, the download dialog is shown; unless it
+                        ' brought the file, DatabasPath keeps its old value and DbLang goes back.
                         If My.Computer.FileSystem.FileExists(sUserPath & "\mainswe.rcp") = True Then
                             objUserInfo.DatabasPath = sUserPath & "\mainswe.rcp"
                         Else
                             frmSvenskaRecept.ShowDialog()
+                            If My.Computer.FileSystem.FileExists(sUserPath & "\mainswe.rcp") = False Then objUserInfo.DbLang = "0"
                         End If
                 End Select
 
@@ -110,9 +111,9 @@ Public Class frmOptions
             'Set language dependent strings.
             Select Case objUserInfo.Sprak
                 Case 0 'English
-                    .Text = "Options"
-                    .cmdCancel.Text = "Cancel"
                     .Text = "Select language"
+                    .cmdCancel.Text = "Cancel"
+                    .Text = "Options"
                     .lblSprak.Text = "Please select your prefered language..."
                     .cmdCheckForUpdate.Text = "Search now"
                     .chkSubmitRecept.Text = "Submit new recipes to Internet."
@@ -123,9 +124,9 @@ Public Class frmOptions
                     .cmbReceptDatabas.Items.Add("Swedish database")
                     .lblDbPath.Text = "Databasepath: " & objUserInfo.DatabasPath
                 Case 1 'Svenska
-                    .Text = "Allternativ"
-                    .cmdCancel.Text = "Avbryt"
                     .Text = "Välj språk"
+                    .cmdCancel.Text = "Avbryt"
+                    .Text = "Allternativ"
                     .lblSprak.Text = "Välj det språk du föredrar att använda..."
                     .cmdCheckForUpdate.Text = "Sök nu"
                     .chkSubmitRecept.Text = "Skicka nya recept till Internet."

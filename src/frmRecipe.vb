@@ -194,7 +194,7 @@ Public Class frmRecipe
 
             If sHemsida <> "" = True Then
                 'Add complete url
-                If InStr(sHemsida, "http://") = 0 Then
+                If InStr(1, sHemsida, "http://", CompareMethod.Text) = 0 And InStr(1, sHemsida, "https://", CompareMethod.Text) = 0 Then
                     sHemsida = "http://" & sHemsida
                 End If
             End If
@@ -609,8 +609,12 @@ Public Class frmRecipe
     Private Sub txtPicture_DragDrop(ByVal sender As Object, _
             ByVal e As System.Windows.Forms.DragEventArgs) Handles txtPicture.DragDrop
         With Me
-            .picRecept.Load(CType(e.Data.GetData(System.Windows.Forms.DataFormats.FileDrop), System.Array).GetValue(0).ToString)
-            .txtPicture.Text = .picRecept.ImageLocation()
+            Try
+                .picRecept.Load(CType(e.Data.GetData(System.Windows.Forms.DataFormats.FileDrop), System.Array).GetValue(0).ToString)
+                .txtPicture.Text = .picRecept.ImageLocation()
+            Catch ex As Exception
+                MsgBox(ex.Message)
+            End Try
         End With
     End Sub
 

@@ -10,7 +10,7 @@ Public NotInheritable Class frmSplash
         End If
 
         'Set details version
-        Version.Text = "Version: " & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & "." & My.Application.Info.Version.MinorRevision
+        Version.Text = "Version: " & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & "." & My.Application.Info.Version.Build
 
         'Set details copyright
         Copyright.Text = "Copyright " & My.Application.Info.Copyright

@@ -58,6 +58,11 @@ Public Class frmSvenskaRecept
                     .Close()
                 Catch ex As Exception
                     MsgBox(ex.Message)
+                    ' The database in use is opened again, and the dialog can be used or left.
+                    objRs.OpenDb()
+                    .cmdGetSvenskaRecept.Enabled = True
+                    .OK_Button.Enabled = True
+                    .Cancel_Button.Enabled = True
                 End Try
             Else
                 objUserInfo.DatabasPath = My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\Velvelix\Cookbook\mainswe.rcp" : objUserInfo.DbLang = 1
@@ -74,6 +79,8 @@ Public Class frmSvenskaRecept
             Try
                 webClientObject.DownloadFile("http://www.recipes-vendor.example/files/swe.rcp", My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\Velvelix\Cookbook\mainswe.rcp")
             Catch ex As Exception
+                ' The caller shows the error and keeps the database it had.
+                Throw
             End Try
         End With
     End Sub

@@ -16,7 +16,7 @@ Module mdlFunctions
     Public iCurrentWindow As Integer
     Public bLoad As Boolean = False
     Public objRs As New ReceptDatabas
-    Public sDatum As Date = "#" & Date.Today.Month & "/" & Date.Today.Day & "/" & Date.Today.Year & "#"
+    Public sDatum As Date = DateSerial(Date.Today.Year, Date.Today.Month, Date.Today.Day)
     Public bSelectSprak As Boolean
 
     Sub ListaKategorier()
@@ -172,6 +172,7 @@ Module mdlFunctions
             End If
 
 
+            sSearchWord = Replace(sSearchWord, "&", " ")
             sSearchWord = Replace(sSearchWord, Chr(34), "&#34;")
             sSearchWord = Replace(sSearchWord, Chr(39), "&#39;")
             sSearchWord = Replace(sSearchWord, " and ", " ")
@@ -180,7 +181,6 @@ Module mdlFunctions
             sSearchWord = Replace(sSearchWord, " eller ", " ")
             sSearchWord = Replace(sSearchWord, "+", " ")
             sSearchWord = Replace(sSearchWord, "-", " ")
-            sSearchWord = Replace(sSearchWord, "&", " ")
             arrFind = Split(sSearchWord, " ")
 
             If arrRecept(12, 0) = 1 Or arrRecept(13, 0) = 0 Then
@@ -678,7 +678,9 @@ Module mdlFunctions
                     bStart = InStr(arrSplit(x), "<#", CompareMethod.Text)
                     If bStart > 0 Then
                         bStart = bStart + 2
-                        arrData(i) = Mid(arrSplit(x), bStart, InStr(arrSplit(x), "#>", CompareMethod.Text) - bStart)
+                        ' Stored escaped, as the program stores its own recipes, so that the
+                        ' recipe page shows it as text.
+                        arrData(i) = DoEscape(Mid(arrSplit(x), bStart, InStr(arrSplit(x), "#>", CompareMethod.Text) - bStart))
                         sTempText = sTempText & arrData(i) & vbNewLine
                         arrSplit(x) = Mid(arrSplit(x), InStr(arrSplit(x), "#>", CompareMethod.Text) + 2)
                         bStart = 0

@@ -62,11 +62,11 @@ Public Class UserInfo
     Public ReadOnly Property CurrentVersion() As Integer
         Get
             ' Version parts are joined as text, then parsed. For example, Major 2, Minor 10,
-            ' MinorRevision 5 gives "2105", which is 2105. The value is recomputed on every read.
+            ' Build 5 gives "2105", which is 2105. The value is recomputed on every read.
             iCurrentVersion = _
                 CInt(My.Application.Info.Version.Major & _
                 My.Application.Info.Version.Minor & _
-                My.Application.Info.Version.MinorRevision)
+                My.Application.Info.Version.Build)
             Return iCurrentVersion
         End Get
     End Property

@@ -1,6 +1,6 @@
 Public Class usrKalender
     'Initierar ett dateobjekt
-    Private sDatum As Date = ("#" & Today.Month & "/" & Today.Day & "/" & Today.Year & "#")
+    Private sDatum As Date = DateSerial(Today.Year, Today.Month, Today.Day)
     'Initierar en array med 42
     Private arrLabels(41) As Label
     'Startdag för första dagen i månaden
@@ -100,9 +100,9 @@ Public Class usrKalender
                     ' The day is set to 1, so a day missing in the target month (the 31st when
                     ' moving into February) never comes up. Afterwards Datum returns the 1st, no
                     ' cell is marked and KalenderClick is not raised.
-                    sDatum = "#12/1/" & Year(sDatum) - 1 & "#"
+                    sDatum = DateSerial(Year(sDatum) - 1, 12, 1)
                 Case Else 'Annars Dra 1 månad
-                    sDatum = "#" & Month(sDatum) - 1 & "/1/" & Year(sDatum) & "#"
+                    sDatum = DateSerial(Year(sDatum), Month(sDatum) - 1, 1)
             End Select
 
             'Rita kalendern
@@ -117,9 +117,9 @@ Public Class usrKalender
             Select Case (Month(sDatum))
                 Case 12
                     ' Same rule as for the previous month: always land on the 1st.
-                    sDatum = "#1/1/" & Year(sDatum) + 1 & "#"
+                    sDatum = DateSerial(Year(sDatum) + 1, 1, 1)
                 Case Else 'Annars lägg till 1 månad
-                    sDatum = "#" & Month(sDatum) + 1 & "/1/" & Year(sDatum) & "#"
+                    sDatum = DateSerial(Year(sDatum), Month(sDatum) + 1, 1)
             End Select
 
             'Rita kalendern
@@ -131,7 +131,7 @@ Public Class usrKalender
     Private Sub cmdToday_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdToday.Click
         With Me
             'Sätt datumet till idag
-            sDatum = "#" & Today.Month & "/" & Today.Day & "/" & Today.Year & "#"
+            sDatum = DateSerial(Today.Year, Today.Month, Today.Day)
             'Rita kalendern
             RitaKalender()
             'Sätt dagens dag fet samt enkel kant
@@ -157,7 +157,7 @@ Public Class usrKalender
 
             ' Weekday with vbSunday gives 1 for Sunday up to 7 for Saturday. This matches lblDay1
             ' sitting under the Sunday caption.
-            iStartDag = Weekday("#" & Month(sDatum) & "/1/" & Year(sDatum) & "#", vbSunday)
+            iStartDag = Weekday(DateSerial(Year(sDatum), Month(sDatum), 1), vbSunday)
             iCount2 = 2
             ' MonthName follows the current culture, not objUserInfo.Sprak.
             .lblMonth.Text = MonthName(Month(sDatum))
@@ -210,7 +210,7 @@ Public Class usrKalender
 
                 'Sätt sDatum till valt datum då
                 'klickade lablen samtidigt som den tar datumet som står i den
-                sDatum = "#" & Month(sDatum) & "/" & lblClick.Text & "/" & Year(sDatum) & "#"
+                sDatum = DateSerial(Year(sDatum), Month(sDatum), lblClick.Text)
 
 
                 'Sätt den valda Labelen till bold samt kant

@@ -35,6 +35,15 @@ Public Class CookbookTests
         Assert.True(WaitFor(Function() Names(main.treeViewRecept.Nodes(0).Nodes).SequenceEqual({"Soups [3]"})))
         EditLabel(main.treeViewRecept.Nodes(0).Nodes("11"), "Broths")
         Assert.Equal("Broths", Query("SELECT kategori FROM tblKategorier WHERE uid=1;")(0, 0))
+        ' Renamed in the search tree, whichever node the recipe tree has selected; a name may
+        ' begin with a bracket.
+        main.txtSearchRecipes.Text = "soup"
+        main.cmdSearchRecipes.PerformClick()
+        main.treeViewRecept.SelectedNode = main.treeViewRecept.Nodes(0)
+        EditLabel(main.treeViewSearch.Nodes(0).Nodes("11"), "[Veg] Soups")
+        Assert.Equal("[Veg] Soups", Query("SELECT kategori FROM tblKategorier WHERE uid=1;")(0, 0))
+        Assert.Equal({"Cookbooks", "[Veg] Soups [3]"}, {main.treeViewRecept.Nodes(0).Text, main.treeViewRecept.Nodes(0).Nodes("11").Text})
+        main.treeViewRecept.SelectedNode = main.treeViewRecept.Nodes(0).Nodes("11")
         ' Deleting asks first; its recipes go too.
         AnswerMessage("No")
         main.btnDeleteKategori.PerformClick()
@@ -78,14 +87,14 @@ Public Class CookbookTests
         f.txtIngredients.Text = "Peas"
         save("Please add some instructions for your new recipe.")
         f.txtInstructions.Text = "Boil."
-        f.txtHemsida.Text = "soup.example/peas"
+        f.txtHemsida.Text = "HTTPS://soup.example/peas"
         f.chkFavorit.Checked = True
         Raise(f.picStar3, "OnClick", EventArgs.Empty)
         f.txtPicture.Text = UserFile("images/rcpdefault.jpg")
         f.cmdSave.PerformClick()
         Assert.True(f.IsDisposed)
         Dim r = Query("SELECT titel, rating, favorit, hemsida, epost, anvrecept FROM tblRecept;")
-        Assert.Equal({"Pea soup", 3, -1, "http://soup.example/peas", "cook@example.org", 1}, {r(0, 0), CInt(r(1, 0)), CInt(r(2, 0)), r(3, 0), r(4, 0), CInt(r(5, 0))})
+        Assert.Equal({"Pea soup", 3, -1, "HTTPS://soup.example/peas", "cook@example.org", 1}, {r(0, 0), CInt(r(1, 0)), CInt(r(2, 0)), r(3, 0), r(4, 0), CInt(r(5, 0))})
         Assert.True(File.Exists(UserFile("images/1.jpg")))
         Assert.Equal("true", Settings().NyttReceptUrlBugg)
         Assert.Equal({"Soups [1]"}, Names(main.treeViewRecept.Nodes(0).Nodes))
@@ -177,6 +186,11 @@ Public Class CookbookTests
         Dim f = MyProject.Forms.frmRecipe
         Assert.Equal("Edit recipe 'Pea soup'", f.Text)
         Assert.Equal("Peas", f.txtIngredients.Text)
+        ' A file that is no picture, dropped on the field, is refused with a message.
+        File.WriteAllText(UserFile("note.txt"), "Peas")
+        Raise(f.txtPicture, "OnDragDrop", New DragEventArgs(New DataObject(DataFormats.FileDrop, {UserFile("note.txt")}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
+        Assert.Equal("", f.txtPicture.Text)
+        Assert.Single(Messages)
         f.txtPicture.Text = UserFile("images/rcpdefault.jpg")
         f.cmbKategorier.SelectedIndex = 1
         f.cmdResteRanking.PerformClick()

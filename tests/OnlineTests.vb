@@ -34,7 +34,7 @@ Public Class OnlineTests
             form.Add(f, "#scs#")
         Next
         form.Add("titel", "#scs#" & sTitle)
-        form.Add("ingredienser", "#scs#Water")
+        form.Add("ingredienser", "#scs#Water, < 1 l")
         form.Add("anvisningar", "#scs#Boil.")
         form.Add("kategorinamn", "#scs#" & sCategory)
         form.Add("lang", "#scs#" & iLang)
@@ -114,6 +114,8 @@ Public Class OnlineTests
         Assert.True(WaitFor(Function() main.lblStatus.Text = "2 recipe(s) downloaded successfully..."))
         Assert.Equal({"Pies [1]", "Soups [1]"}, main.treeViewRecept.Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray())
         Assert.Equal(2, CInt(Query("SELECT Count(uid) FROM tblKategorier;")(0, 0)))
+        ' Kept as the program keeps its own recipes, so that the page shows the text as it is.
+        Assert.Equal("Water, &#60; 1 l", Query("SELECT ingredienser FROM tblRecept WHERE titel='Apple pie';")(0, 0))
         Assert.True(main.cmdDownloadRecipes.Enabled)
         main.cmdDownloadRecipes.PerformClick()
         Assert.True(WaitFor(Function() main.lblStatus.Text = "No new recipes for download..."))
@@ -157,6 +159,19 @@ Public Class OnlineTests
         Assert.EndsWith("\mainswe.rcp", Settings().DatabasPath)
         Assert.Equal("Soppor [1]", main.treeViewRecept.Nodes(0).Nodes(0).Text)
         Assert.Equal("Ärtsoppa", main.treeViewRecept.Nodes(0).Nodes(0).Nodes(0).Text)
+    End Sub
+
+    <Fact>
+    Public Sub SwedishDatabaseNotFetchedKeepsTheDatabase()
+        If Isolated() Then Return
+        Environment.SetEnvironmentVariable("http_proxy", "http://127.0.0.1:9")
+        Answer(Of frmSvenskaRecept)(Sub(f)
+                                        f.cmdGetSvenskaRecept.PerformClick()
+                                        f.Cancel_Button.PerformClick()
+                                    End Sub)
+        Dim main = StartProgram(iSprak:=1)
+        Assert.EndsWith("\main.rcp", Settings().DatabasPath)
+        Assert.Equal("Antal recept i din databas: 0", main.lblAntalRecept.Text)
     End Sub
 
     <Fact>

@@ -15,6 +15,8 @@ Public Class PlannerTests
     <Fact>
     Public Sub MenuPlannerPlansMovesShowsAndRemoves()
         If Isolated() Then Return
+        ' On a machine whose dates read day first.
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
         Dim main = StartProgram()
         Sql("INSERT INTO tblKategorier (kategori) VALUES ('Soups');",
             "INSERT INTO tblRecept (titel, kategori) VALUES ('Pea soup', 1);")
@@ -30,7 +32,7 @@ Public Class PlannerTests
         Assert.Equal(MonthName(dLast.Month), main.objKalender.lblMonth.Text)
         Raise(FindAll(Of Label)(main.objKalender).First(Function(l) l.Name.StartsWith("lblDay") AndAlso l.Text = CStr(dLast.Day)), "OnClick", EventArgs.Empty)
         Assert.Equal(dLast, main.objKalender.Datum)
-        Assert.Equal(WeekdayName(Weekday(dLast)) & ", " & MonthName(dLast.Month) & " " & dLast.Day & " " & dLast.Year, main.lblMatsedel0.Text)
+        Assert.Equal(WeekdayName(Weekday(dLast), False, FirstDayOfWeek.Sunday) & ", " & MonthName(dLast.Month) & " " & dLast.Day & " " & dLast.Year, main.lblMatsedel0.Text)
         ' A recipe dragged from the tree onto the fourth day.
         main.treeViewRecept.SelectedNode = main.treeViewRecept.Nodes(0).Nodes(0).Nodes(0)
         Raise(main.lstMatsedel3, "OnDragDrop", Drop("Pea soup"))
@@ -65,15 +67,21 @@ Public Class PlannerTests
     Public Sub OptionsAreSavedAndLanguageChangeAsksForRestart()
         If Isolated() Then Return
         Dim main = StartProgram()
+        Dim sEmpty As String = ""
         Answer(Of frmOptions)(Sub(f)
+                                  f.txtNrLatestRecept.Text = ""
+                                  f.cmdOk.PerformClick()
+                                  sEmpty = f.Text & ": " & Messages.Last()
                                   f.txtNrLatestRecept.Text = "7"
                                   f.chkUpdatesStartup.Checked = False
                                   f.chkSubmitRecept.Checked = True
                                   f.cmbSprak.SelectedIndex = 1
                                   f.cmdOk.PerformClick()
                               End Sub)
+        AnswerMessage("OK")
         AnswerMessage("No")
         main.OptionToolStripMenuItem.PerformClick()
+        Assert.Equal("Options: The value entered must be numeric.", sEmpty)
         Assert.Equal("FennoZa måste startas om för att ändringarna ska genomföras. Vill du starta om nu?", Messages.Last())
         Dim sSettings As String = File.ReadAllText(UserFile("userinfo.dat"))
         Assert.Contains("<sprak>1</sprak>", sSettings)
@@ -108,6 +116,7 @@ Public Class PlannerTests
         main.ExitToolStripMenuItem.PerformClick()
         Dim sSettings As String = File.ReadAllText(UserFile("userinfo.dat"))
         Assert.Contains("<lastselectedrecept>1</lastselectedrecept>", sSettings)
+        Assert.Contains("<lastselectedkategori>0</lastselectedkategori>", sSettings)
         Assert.Contains("<sprak>0</sprak>", sSettings)
     End Sub
 
