@@ -292,8 +292,9 @@ Partial Public Class frmMain
                     iUid = CInt(Mid(e.Node.Name, 2))
                     iNamn = DoEscape(e.Label)
                     ' The category's node under Cookbooks, whichever tree the edited node is in.
-                    iKat = treeViewRecept.Nodes(0).Nodes(e.Node.Name).Text
-                    iAntalNoder = treeViewRecept.Nodes(0).Nodes(e.Node.Name).GetNodeCount(True)
+                    Dim nodKategori As TreeNode = treeViewRecept.Nodes(0).Nodes(e.Node.Name)
+                    iKat = nodKategori.Text
+                    iAntalNoder = nodKategori.GetNodeCount(True)
 
                     ' Ta bort eventuell nod count i kategorinamnen
                     iIndex = InStr(iNamn, " [", CompareMethod.Text)
@@ -316,7 +317,7 @@ Partial Public Class frmMain
                     If Not IsArray(arrKategori) Then
                         ' Namnet är tillgängligt
                         objRs.UpdateRecordset("UPDATE tblKategorier SET kategori='" & iNamn & "' WHERE uid=" & iUid & ";")
-                        treeViewRecept.Nodes(0).Nodes(e.Node.Name).Text = iNamn & " [" & CStr(iAntalNoder) & "]"
+                        nodKategori.Text = iNamn & " [" & CStr(iAntalNoder) & "]"
                     Else
                         ' Namnet är upptaget
                         Select Case objUserInfo.Sprak

@@ -16,7 +16,7 @@ Module mdlFunctions
     Public iCurrentWindow As Integer
     Public bLoad As Boolean = False
     Public objRs As New ReceptDatabas
-    Public sDatum As Date = DateSerial(Date.Today.Year, Date.Today.Month, Date.Today.Day)
+    Public sDatum As Date = Date.Today
     Public bSelectSprak As Boolean
 
     Sub ListaKategorier()

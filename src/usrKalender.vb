@@ -1,6 +1,6 @@
 Public Class usrKalender
     'Initierar ett dateobjekt
-    Private sDatum As Date = DateSerial(Today.Year, Today.Month, Today.Day)
+    Private sDatum As Date = Today
     'Initierar en array med 42
     Private arrLabels(41) As Label
     'Startdag för första dagen i månaden
@@ -131,7 +131,7 @@ Public Class usrKalender
     Private Sub cmdToday_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdToday.Click
         With Me
             'Sätt datumet till idag
-            sDatum = DateSerial(Today.Year, Today.Month, Today.Day)
+            sDatum = Today
             'Rita kalendern
             RitaKalender()
             'Sätt dagens dag fet samt enkel kant
