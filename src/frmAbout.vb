@@ -3,9 +3,9 @@ Public Class frmAbout
     Private Sub frmAbout_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         With Me
             Select Case objUserInfo.Sprak
-                Case 0
+                Case enumSprak.Engelska
                     .Text = "About " & My.Application.Info.ProductName
-                Case 1
+                Case enumSprak.Svenska
                     .Text = "Om " & My.Application.Info.ProductName
             End Select
             .lblProduct.Text = My.Application.Info.ProductName

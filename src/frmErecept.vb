@@ -12,7 +12,7 @@ Public Class frmErecept
         With Me
             ' 0 is English and 1 is Swedish. Any other value keeps the designer's English text.
             Select Case objUserInfo.Sprak
-                Case 0
+                Case enumSprak.Engelska
                     .Text = "Mail recipe"
                     .cmdSend.Text = "Send"
                     .lblMail.Text = "Your emailadress"
@@ -20,7 +20,7 @@ Public Class frmErecept
                     .lblPassword.Text = "Password"
                     .lblToMail.Text = "To (emailadress)"
                     .lblUsername.Text = "Username"
-                Case 1
+                Case enumSprak.Svenska
                     .Text = "E-posta recept"
                     .cmdSend.Text = "Skicka"
                     .lblMail.Text = "Din epostadress"
@@ -47,18 +47,18 @@ Public Class frmErecept
             If objErecept.SmtpServer = "" Or objErecept.Port = 0 Or objErecept.From = "" Then
                 .cmdSend.Enabled = False
                 Select Case objUserInfo.Sprak
-                    Case 0
+                    Case enumSprak.Engelska
                         .lblShowHide.Text = "<< Hide settings >>"
-                    Case 1
+                    Case enumSprak.Svenska
                         .lblShowHide.Text = "<< Dölj inställningar >>"
                 End Select
                 .pnlSettings.BringToFront()
                 iCurrentPanel = 0
             Else
                 Select Case objUserInfo.Sprak
-                    Case 0
+                    Case enumSprak.Engelska
                         .lblShowHide.Text = "<< Show settings >>"
-                    Case 1
+                    Case enumSprak.Svenska
                         .lblShowHide.Text = "<< Visa inställningar >>"
                 End Select
                 .pnlMain.BringToFront()
@@ -79,9 +79,9 @@ Public Class frmErecept
                         objErecept.Port = CInt(DoEscape(.txtPort.Text))
                     Else
                         Select Case objUserInfo.Sprak
-                            Case 0
+                            Case enumSprak.Engelska
                                 MsgBox("You must enter an numeric value for Port.")
-                            Case 1
+                            Case enumSprak.Svenska
                                 MsgBox("Du måste ange ett siffervärde för Port.")
                         End Select
 
@@ -94,9 +94,9 @@ Public Class frmErecept
                     objErecept.SaveSettings()
 
                     Select Case objUserInfo.Sprak
-                        Case 0
+                        Case enumSprak.Engelska
                             .lblShowHide.Text = "<< Show settings >>"
-                        Case 1
+                        Case enumSprak.Svenska
                             .lblShowHide.Text = "<< Visa inställningar >>"
                     End Select
 
@@ -112,9 +112,9 @@ Public Class frmErecept
                     ' used to send.
                     .cmdSend.Enabled = False
                     Select Case objUserInfo.Sprak
-                        Case 0
+                        Case enumSprak.Engelska
                             .lblShowHide.Text = "<< Hide settings >>"
-                        Case 1
+                        Case enumSprak.Svenska
                             .lblShowHide.Text = "<< Dölj inställningar >>"
                     End Select
 
@@ -133,9 +133,9 @@ Public Class frmErecept
                 Dim sclClient As New SmtpClient(objErecept.SmtpServer, objErecept.Port)
                 Dim strMessageBody As String = frmMain.browserRecept.DocumentText
                 Select Case objUserInfo.Sprak
-                    Case 0
+                    Case enumSprak.Engelska
                         .lblStatus.Text = "Sending recipe..."
-                    Case 1
+                    Case enumSprak.Svenska
                         .lblStatus.Text = "Skickar recept..."
                 End Select
                 'Get message
@@ -155,9 +155,9 @@ Public Class frmErecept
                 Dim strMailSignature As String = "</center>" & vbNewLine
                 strMailSignature &= "<table align=""center"" width=""90%"" cellpadding=""4"" cellspacing=""4"" border=""0"">" & vbNewLine
                 Select Case objUserInfo.Sprak
-                    Case 0
+                    Case enumSprak.Engelska
                         strMailSignature &= "<tr><td align=""center"" width=""100%"">This recipe was sent with <a href=""http://www.recipevendor.example/cookbook/"">FennoZa</a></td></tr>" & vbNewLine
-                    Case 1
+                    Case enumSprak.Svenska
                         strMailSignature &= "<tr><td align=""center"" width=""100%"">Detta recept skickades med <a href=""http://se.recipevendor.example/cookbook/"">FennoZa</a></td></tr>" & vbNewLine
                 End Select
                 strMailSignature &= "</table>" & vbNewLine
@@ -200,9 +200,9 @@ Public Class frmErecept
                     Application.DoEvents()
                     sclClient.Send(msgMail)
                     Select Case objUserInfo.Sprak
-                        Case 0
+                        Case enumSprak.Engelska
                             frmMain.lblStatus.Text = "Recipe sent successfully..."
-                        Case 1
+                        Case enumSprak.Svenska
                             frmMain.lblStatus.Text = "Receptet skickat..."
                     End Select
 
@@ -220,9 +220,9 @@ Public Class frmErecept
                 .tmrErecept.Enabled = True
             Else
                 Select Case objUserInfo.Sprak
-                    Case 0
+                    Case enumSprak.Engelska
                         MsgBox("Please enter an valid emailadress.")
-                    Case 1
+                    Case enumSprak.Svenska
                         MsgBox("Vänligen ange en korrekt e-postadress.")
                 End Select
                 .txtToEpost.Focus()

@@ -15,7 +15,7 @@ Partial Public Class frmMain
             frmSprak.TopMost = True
         End If
         Select Case objUserInfo.Sprak
-            Case 0  ' English
+            Case enumSprak.Engelska
                 Me.FileToolStripMenuItem.Text = "File"
                 Me.NewRecipeToolStripMenuItem.Text = "New recipe..."
                 Me.EditSelectedRecipeToolStripMenuItem.Text = "Edit selected recipe..."
@@ -68,7 +68,7 @@ Partial Public Class frmMain
                 Call Me.cmbRating.Items.Add("3 stars or more")
                 Call Me.cmbRating.Items.Add("4 stars or more")
                 Call Me.cmbRating.Items.Add("5 stars")
-            Case 1  ' Svenska
+            Case enumSprak.Svenska
                 Me.FileToolStripMenuItem.Text = "Arkiv"
                 Me.NewRecipeToolStripMenuItem.Text = "Nytt recept..."
                 Me.EditSelectedRecipeToolStripMenuItem.Text = "Redigera valt recept..."
@@ -169,9 +169,9 @@ Partial Public Class frmMain
 
         ' Sätt texten till arbetsbänksinfo beroende på språk
         Select Case objUserInfo.Sprak
-            Case 0
+            Case enumSprak.Engelska
                 Me.lblMatsedelInfo.Text = "Drag and drop recipes from the recipelist on your left to one of the listboxes to your right." & vbCrLf & vbCrLf & "Change date by clicking the calendar above." & vbCrLf & vbCrLf & "The listboxes are arranged from the selected date and 7 days forward." & vbCrLf & vbCrLf & "To remove a recipe from your menu, click the remove button."
-            Case 1
+            Case enumSprak.Svenska
                 Me.lblMatsedelInfo.Text = "Dra och släpp recept från listan till vänster till någon av boxarna till höger." & vbCrLf & vbCrLf & "Ändra datum genom att klicka på kalendern ovanför." & vbCrLf & vbCrLf & "Listboxarna är listade 7 dagar framåt från valt datum." & vbCrLf & vbCrLf & "För att radera ett recept, klicka på Ta bort-knappen."
         End Select
 
@@ -276,9 +276,9 @@ Partial Public Class frmMain
                     e.CancelEdit = True
 
                     Select Case objUserInfo.Sprak
-                        Case 0
+                        Case enumSprak.Engelska
                             Call MsgBox("Your cookbook already contains a recipe with the name " & e.Label & ". Please choose another name.")
-                        Case 1
+                        Case enumSprak.Svenska
                             Call MsgBox("Det finns redan ett recept med titeln " & e.Label & ". Vänligen välj ett annat namn.")
                     End Select
                 End If
@@ -321,9 +321,9 @@ Partial Public Class frmMain
                     Else
                         ' Namnet är upptaget
                         Select Case objUserInfo.Sprak
-                            Case 0  ' English
+                            Case enumSprak.Engelska
                                 sMsg = "Your cookbook already contains a category with the name " & iNamn & "." & vbCrLf & "Do you want to move all recipes from category " & iKat & " to category " & iNamn & "?"
-                            Case 1  ' Svenska
+                            Case enumSprak.Svenska
                                 sMsg = "Det finns redan en kategori med namnet " & iNamn & "." & vbCrLf & "Vill du flytta alla recept från " & iKat & " till kategori " & iNamn & "?"
                         End Select
 

@@ -303,9 +303,9 @@ Partial Public Class frmMain
         ' Sprak 0 shows English text and 1 shows Swedish. Any other value leaves the status label
         ' unchanged, though it is still sent as the lang parameter.
         Select Case objUserInfo.Sprak
-            Case 0
+            Case enumSprak.Engelska
                 lblStatus.Text = "Downloading webratings..."
-            Case 1
+            Case enumSprak.Svenska
                 lblStatus.Text = "Laddar ner onlinebetyg..."
         End Select
         browserUpdater.Navigate("http://www.recipe-ratings.example/cookbook/_subs/getreciperatings.asp?what=getratings&lang=" & objUserInfo.Sprak)

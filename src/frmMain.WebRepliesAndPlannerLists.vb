@@ -23,17 +23,17 @@ Partial Public Class frmMain
                         ' as a failure.
                         If sStatus = "Success" Then
                             Select Case objUserInfo.Sprak
-                                Case 0
+                                Case enumSprak.Engelska
                                     .lblStatus.Text = "Rating submitted successfully"
-                                Case 1
+                                Case enumSprak.Svenska
                                     .lblStatus.Text = "Betyget har skickats"
                             End Select
                             .tmrStatusBar.Enabled = True
                         Else
                             Select Case objUserInfo.Sprak
-                                Case 0
+                                Case enumSprak.Engelska
                                     .lblStatus.Text = "Could not submit rating..."
-                                Case 1
+                                Case enumSprak.Svenska
                                     .lblStatus.Text = "Kunde inte skicka betyg..."
                             End Select
                             .tmrStatusBar.Enabled = True
@@ -51,9 +51,9 @@ Partial Public Class frmMain
                         ElseIf .browserUpdater.DocumentTitle = "#Recipe submitted successfully#" Then
                             iWebUpdaterStatus = 0
                             Select Case objUserInfo.Sprak
-                                Case 0
+                                Case enumSprak.Engelska
                                     .lblStatus.Text = "Recipe submitted successfully"
-                                Case 1
+                                Case enumSprak.Svenska
                                     .lblStatus.Text = "Receptet har skickats"
                             End Select
                             .tmrStatusBar.Enabled = True
@@ -76,9 +76,9 @@ Partial Public Class frmMain
                         Else
                             iWebUpdaterStatus = 0
                             Select Case objUserInfo.Sprak
-                                Case 0
+                                Case enumSprak.Engelska
                                     .lblStatus.Text = "Error submitting recipe..."
-                                Case 1
+                                Case enumSprak.Svenska
                                     .lblStatus.Text = "Ett fel inträffade vid skickandet av receptet..."
                             End Select
                             .tmrStatusBar.Enabled = True
@@ -87,9 +87,9 @@ Partial Public Class frmMain
                         If .browserUpdater.DocumentTitle = "#Download success#" Then
                             iWebUpdaterStatus = 0
                             Select Case objUserInfo.Sprak
-                                Case 0
+                                Case enumSprak.Engelska
                                     .lblStatus.Text = "Download completed - saving recipes..."
-                                Case 1
+                                Case enumSprak.Svenska
                                     .lblStatus.Text = "Recepten nerladdade - sparar..."
                             End Select
                             ' The download button is not re-enabled on this path, unlike the other
@@ -97,9 +97,9 @@ Partial Public Class frmMain
                             mdlFunctions.DownloadRecept()
                         ElseIf .browserUpdater.DocumentTitle = "#No new recipes#" Then
                             Select Case objUserInfo.Sprak
-                                Case 0
+                                Case enumSprak.Engelska
                                     .lblStatus.Text = "No new recipes for download..."
-                                Case 1
+                                Case enumSprak.Svenska
                                     .lblStatus.Text = "Det finns inga nya recept..."
                             End Select
                             .tmrStatusBar.Enabled = True
@@ -107,9 +107,9 @@ Partial Public Class frmMain
                             .cmdDownloadRecipes.Enabled = True
                         Else
                             Select Case objUserInfo.Sprak
-                                Case 0
+                                Case enumSprak.Engelska
                                     .lblStatus.Text = "Could not download recipes..."
-                                Case 1
+                                Case enumSprak.Svenska
                                     .lblStatus.Text = "Kunde inte ladda ner recept..."
                             End Select
                             .tmrStatusBar.Enabled = True
@@ -132,9 +132,9 @@ Partial Public Class frmMain
                                 frmUpdate.ShowDialog()
                             Else
                                 Select Case objUserInfo.Sprak
-                                    Case 0
+                                    Case enumSprak.Engelska
                                         .lblStatus.Text = "No updates available..."
-                                    Case 1
+                                    Case enumSprak.Svenska
                                         .lblStatus.Text = "Inga uppdateringar tillgängliga..."
                                 End Select
                                 .tmrStatusBar.Enabled = True
@@ -306,9 +306,9 @@ Partial Public Class frmMain
                     ' only; no database row is touched.
                     objLB.Items.Remove(objLB.SelectedItem)
                     Select Case objUserInfo.Sprak
-                        Case 0
+                        Case enumSprak.Engelska
                             .lblStatus.Text = "The selected recipe does not exist and was removed from the list."
-                        Case 1
+                        Case enumSprak.Svenska
                             .lblStatus.Text = "Det markerade receptet finns inte och togs bort från listan."
                     End Select
                     .tmrStatusBar.Enabled = True

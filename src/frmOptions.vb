@@ -6,9 +6,9 @@ Public Class frmOptions
             ' dialog open with focus on the box.
             If Not IsNumeric(txtNrLatestRecept.Text) Then
                 Select Case objUserInfo.Sprak
-                    Case 0
+                    Case enumSprak.Engelska
                         MsgBox("The value entered must be numeric.")
-                    Case 1
+                    Case enumSprak.Svenska
                         MsgBox("Det angivna värdet måste vara numeriskt.")
                 End Select
                 txtNrLatestRecept.Focus()
@@ -51,9 +51,9 @@ Public Class frmOptions
 
                 Dim sMessage As String = ""
                 Select Case objUserInfo.Sprak
-                    Case 0
+                    Case enumSprak.Engelska
                         sMessage = "FennoZa must be restarted for the changes to take effect. Do you want to restart now."
-                    Case 1
+                    Case enumSprak.Svenska
                         sMessage = "FennoZa måste startas om för att ändringarna ska genomföras. Vill du starta om nu?"
                 End Select
                 ' Answering No keeps the program running with the new database already open. Yes
@@ -110,7 +110,7 @@ Public Class frmOptions
 
             'Set language dependent strings.
             Select Case objUserInfo.Sprak
-                Case 0 'English
+                Case enumSprak.Engelska
                     .Text = "Select language"
                     .cmdCancel.Text = "Cancel"
                     .Text = "Options"
@@ -123,7 +123,7 @@ Public Class frmOptions
                     .cmbReceptDatabas.Items.Add("English database")
                     .cmbReceptDatabas.Items.Add("Swedish database")
                     .lblDbPath.Text = "Databasepath: " & objUserInfo.DatabasPath
-                Case 1 'Svenska
+                Case enumSprak.Svenska
                     .Text = "Välj språk"
                     .cmdCancel.Text = "Avbryt"
                     .Text = "Allternativ"

@@ -6,7 +6,7 @@ Public Class frmSprak
             ' changes which choice sets Sprak to 1.
             If .cmbSprak.SelectedIndex = 1 Then
                 Try
-                    objUserInfo.Sprak = 1
+                    objUserInfo.Sprak = enumSprak.Svenska
                     ' Blocks until the Swedish window closes; any exception from it is ignored, so
                     ' this dialog still closes with OK.
                     frmSvenskaRecept.ShowDialog()
@@ -15,7 +15,7 @@ Public Class frmSprak
                 .DialogResult = Windows.Forms.DialogResult.OK
                 .Close()
             Else
-                objUserInfo.Sprak = 0
+                objUserInfo.Sprak = enumSprak.Engelska
                 .DialogResult = Windows.Forms.DialogResult.OK
                 .Close()
             End If
@@ -25,7 +25,7 @@ Public Class frmSprak
 
     Private Sub Cancel_Button_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Cancel_Button.Click
         'Välj engelska som standard om programmet avbryts
-        objUserInfo.Sprak = 0
+        objUserInfo.Sprak = enumSprak.Engelska
         Me.DialogResult = Windows.Forms.DialogResult.Cancel
         Me.Close()
     End Sub

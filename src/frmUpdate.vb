@@ -8,10 +8,10 @@ Public Class frmUpdate
     Private Sub frmUpdate_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         With Me
             Select Case objUserInfo.Sprak
-                Case 0
+                Case enumSprak.Engelska
                     .lblUpdate.Text = "There is an update available for FennoZa. Click on the link below to download the update."
                     .Text = "Update available"
-                Case 1
+                Case enumSprak.Svenska
                     .lblUpdate.Text = "Det finns en uppdatering till FennoZa. Klicka på länken nedan för att ladda ner den."
                     .Text = "Uppdatering tillgänglig"
             End Select
