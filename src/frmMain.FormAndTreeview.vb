@@ -154,7 +154,7 @@ Partial Public Class frmMain
         objLabel(6) = Me.lblMatsedel6
 
         objLstBox(0).Height = (Me.pnlKalender.Height / 7) - 19
-        objLabel(0).Text = WeekdayName(Weekday(sDatum))
+        objLabel(0).Text = WeekdayName(Weekday(dDatum))
         objLstBox(0).Width = pnlKalender.Width - 223
 
         For iCount = 1 To 6
@@ -162,9 +162,9 @@ Partial Public Class frmMain
             objLstBox(iCount).Top = objLstBox(iCount - 1).Top + objLstBox(iCount - 1).Height + 19
             objLstBox(iCount).Width = pnlKalender.Width - 223
 
-            sDatum = DateAdd(DateInterval.Day, iCount, Date.Today)
+            dDatum = DateAdd(DateInterval.Day, iCount, Date.Today)
             objLabel(iCount).Top = objLstBox(iCount).Top - 16
-            objLabel(iCount).Text = WeekdayName(Weekday(sDatum))
+            objLabel(iCount).Text = WeekdayName(Weekday(dDatum))
         Next iCount
 
         ' Sätt texten till arbetsbänksinfo beroende på språk
@@ -255,8 +255,8 @@ Partial Public Class frmMain
         Dim iUid As Integer
         Dim iAntalNoder As Integer
         Dim iIndex As Integer
-        Dim iNamn As String
-        Dim iKat As String
+        Dim sNamn As String
+        Dim sKat As String
         Dim sMsg As String = ""
 
         If Mid(e.Node.Name, 1, 1) = "2" Or Mid(e.Node.Name, 1, 1) = "4" Or Mid(e.Node.Name, 1, 1) = "6" Then
@@ -290,41 +290,41 @@ Partial Public Class frmMain
             If Mid(e.Node.Name, 1, 1) = "1" Then
                 If e.Label <> Nothing And e.Label <> "" Then
                     iUid = CInt(Mid(e.Node.Name, 2))
-                    iNamn = DoEscape(e.Label)
+                    sNamn = DoEscape(e.Label)
                     ' The category's node under Cookbooks, whichever tree the edited node is in.
                     Dim nodKategori As TreeNode = treeViewRecept.Nodes(0).Nodes(e.Node.Name)
-                    iKat = nodKategori.Text
+                    sKat = nodKategori.Text
                     iAntalNoder = nodKategori.GetNodeCount(True)
 
                     ' Ta bort eventuell nod count i kategorinamnen
-                    iIndex = InStr(iNamn, " [", CompareMethod.Text)
+                    iIndex = InStr(sNamn, " [", CompareMethod.Text)
                     If iIndex > 0 Then
-                        iNamn = Mid(iNamn, 1, iIndex - 1)
+                        sNamn = Mid(sNamn, 1, iIndex - 1)
                     End If
 
-                    iIndex = InStr(iKat, " [", CompareMethod.Text)
+                    iIndex = InStr(sKat, " [", CompareMethod.Text)
                     If iIndex > 0 Then
-                        iKat = Mid(iKat, 1, iIndex - 1)
+                        sKat = Mid(sKat, 1, iIndex - 1)
                     End If
 
-                    If LCase(iNamn) = LCase(iKat) Then
+                    If LCase(sNamn) = LCase(sKat) Then
                         e.CancelEdit = True
                         Exit Sub
                     End If
 
-                    arrKategori = objRs.GetRecordset("SELECT uid FROM tblKategorier WHERE kategori='" & iNamn & "';")
+                    arrKategori = objRs.GetRecordset("SELECT uid FROM tblKategorier WHERE kategori='" & sNamn & "';")
                     ' Kolla så att det inte finns någon annan med samma namn
                     If Not IsArray(arrKategori) Then
                         ' Namnet är tillgängligt
-                        objRs.UpdateRecordset("UPDATE tblKategorier SET kategori='" & iNamn & "' WHERE uid=" & iUid & ";")
-                        nodKategori.Text = iNamn & " [" & CStr(iAntalNoder) & "]"
+                        objRs.UpdateRecordset("UPDATE tblKategorier SET kategori='" & sNamn & "' WHERE uid=" & iUid & ";")
+                        nodKategori.Text = sNamn & " [" & CStr(iAntalNoder) & "]"
                     Else
                         ' Namnet är upptaget
                         Select Case objUserInfo.Sprak
                             Case enumSprak.Engelska
-                                sMsg = "Your cookbook already contains a category with the name " & iNamn & "." & vbCrLf & "Do you want to move all recipes from category " & iKat & " to category " & iNamn & "?"
+                                sMsg = "Your cookbook already contains a category with the name " & sNamn & "." & vbCrLf & "Do you want to move all recipes from category " & sKat & " to category " & sNamn & "?"
                             Case enumSprak.Svenska
-                                sMsg = "Det finns redan en kategori med namnet " & iNamn & "." & vbCrLf & "Vill du flytta alla recept från " & iKat & " till kategori " & iNamn & "?"
+                                sMsg = "Det finns redan en kategori med namnet " & sNamn & "." & vbCrLf & "Vill du flytta alla recept från " & sKat & " till kategori " & sNamn & "?"
                         End Select
 
                         If MsgBox(sMsg, MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then

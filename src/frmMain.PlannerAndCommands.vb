@@ -233,8 +233,8 @@ Partial Public Class frmMain
     Private Sub btnNewKategori_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnNewKategori.Click
         Dim sTemp As String = ""
         Dim sKategori As String
-        Dim objR As Array
-        Dim objF As Array
+        Dim arrKategori As Array
+        Dim arrNyKategori As Array
         With Me
             Select Case objUserInfo.Sprak
                 Case enumSprak.Engelska
@@ -247,8 +247,8 @@ Partial Public Class frmMain
             ' escaped and are unescaped only for display.
             sKategori = DoEscape(InputBox(sTemp))
             If sKategori <> "" Then
-                objR = objRs.GetRecordset("SELECT uid FROM tblKategorier WHERE kategori='" & sKategori & "';")
-                If IsArray(objR) = True Then
+                arrKategori = objRs.GetRecordset("SELECT uid FROM tblKategorier WHERE kategori='" & sKategori & "';")
+                If IsArray(arrKategori) = True Then
                     Select Case objUserInfo.Sprak
                         Case enumSprak.Engelska
                             MsgBox("You already have a category named " & sKategori & ". Please chose another name.")
@@ -261,8 +261,8 @@ Partial Public Class frmMain
                     ' The new category is taken to be the row with the highest uid. Its uid
                     ' becomes the node key after the "1" prefix, and " [0]" shows an empty recipe
                     ' count.
-                    objF = objRs.GetRecordset("SELECT TOP 1 uid, kategori FROM tblKategorier ORDER BY uid DESC;")
-                    .treeViewRecept.Nodes.Item(0).Nodes.Add("1" & objF(0, 0), DoUnEscape(objF(1, 0)) & " [0]", 0, 0)
+                    arrNyKategori = objRs.GetRecordset("SELECT TOP 1 uid, kategori FROM tblKategorier ORDER BY uid DESC;")
+                    .treeViewRecept.Nodes.Item(0).Nodes.Add("1" & arrNyKategori(0, 0), DoUnEscape(arrNyKategori(1, 0)) & " [0]", 0, 0)
                 End If
             End If
         End With

@@ -238,7 +238,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub chkFavorite_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkFavorite.CheckedChanged
-        Dim ReceptArray As Array
+        Dim arrKategoriNoder As Array
         ' The database and tree are only updated while the box is enabled and a recipe is loaded.
         ' State changes made while it is disabled have no effect.
         If chkFavorite.Enabled = True And IsArray(arrRecept) = True Then
@@ -250,11 +250,11 @@ Partial Public Class frmMain
                     ' Favourites sit under root node 1. Category keys are "1" plus arrRecept(10,
                     ' 0) and recipe keys are "4" plus the uid. Passing False searches direct
                     ' children only.
-                    ReceptArray = treeViewRecept.Nodes.Item(1).Nodes.Find("1" & arrRecept(10, 0), False)
+                    arrKategoriNoder = treeViewRecept.Nodes.Item(1).Nodes.Find("1" & arrRecept(10, 0), False)
 
                     ' Find returns an empty array when nothing matches, and UBound of an empty
                     ' array is -1.
-                    If UBound(ReceptArray) > -1 Then
+                    If UBound(arrKategoriNoder) > -1 Then
                         treeViewRecept.Nodes.Item(1).Nodes.Item("1" & arrRecept(10, 0)).Nodes.Add("4" & arrRecept(0, 0), arrRecept(1, 0), 1, 1)
                     Else
                         ' The category node is created on demand before the recipe is added

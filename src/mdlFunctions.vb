@@ -16,7 +16,7 @@ Module mdlFunctions
     Public iCurrentWindow As Integer
     Public bLoad As Boolean = False
     Public objRs As New ReceptDatabas
-    Public sDatum As Date = Date.Today
+    Public dDatum As Date = Date.Today
     Public bSelectSprak As Boolean
 
     Sub ListaKategorier()
@@ -141,9 +141,9 @@ Module mdlFunctions
 
     Sub VisaRecept(ByVal uid As Integer, ByVal bMarkSearchWord As Boolean)
         Dim sMessage As String = ""
-        Dim bStart As Integer
-        Dim bEnd As Integer
-        Dim bTemp As String
+        Dim iStart As Integer
+        Dim iEnd As Integer
+        Dim sTemp As String
         Dim y As Integer
         Dim z As Integer
         Dim sTempRating As String
@@ -245,10 +245,10 @@ Module mdlFunctions
                 sMessage = Replace(sMessage, "[/picture]", "")
                 sMessage = Replace(sMessage, "[picturefile]", sUserPath & "\images\" & arrRecept(0, 0) & ".jpg")
             Else
-                bStart = InStr(sMessage, "[picture]", CompareMethod.Text)
-                bEnd = InStr(sMessage, "[/picture]", CompareMethod.Text) + 10
-                bTemp = Mid(sMessage, bStart, bEnd - bStart)
-                sMessage = Replace(sMessage, bTemp, "")
+                iStart = InStr(sMessage, "[picture]", CompareMethod.Text)
+                iEnd = InStr(sMessage, "[/picture]", CompareMethod.Text) + 10
+                sTemp = Mid(sMessage, iStart, iEnd - iStart)
+                sMessage = Replace(sMessage, sTemp, "")
             End If
 
             If arrRecept(4, 0).ToString <> "" Then
@@ -666,7 +666,7 @@ Module mdlFunctions
         Dim sTempText As String = ""
         Dim sHTMLText As String
         Dim arrSplit() As String
-        Dim bStart As Integer
+        Dim iStart As Integer
         Dim iCount As Integer = 0
         Dim arrCheck As Array
 
@@ -675,15 +675,15 @@ Module mdlFunctions
             arrSplit = Split(sHTMLText, "</recept>")
             For x = 0 To UBound(arrSplit) - 1
                 For i = 0 To 12
-                    bStart = InStr(arrSplit(x), "<#", CompareMethod.Text)
-                    If bStart > 0 Then
-                        bStart = bStart + 2
+                    iStart = InStr(arrSplit(x), "<#", CompareMethod.Text)
+                    If iStart > 0 Then
+                        iStart = iStart + 2
                         ' Stored escaped, as the program stores its own recipes, so that the
                         ' recipe page shows it as text.
-                        arrData(i) = DoEscape(Mid(arrSplit(x), bStart, InStr(arrSplit(x), "#>", CompareMethod.Text) - bStart))
+                        arrData(i) = DoEscape(Mid(arrSplit(x), iStart, InStr(arrSplit(x), "#>", CompareMethod.Text) - iStart))
                         sTempText = sTempText & arrData(i) & vbNewLine
                         arrSplit(x) = Mid(arrSplit(x), InStr(arrSplit(x), "#>", CompareMethod.Text) + 2)
-                        bStart = 0
+                        iStart = 0
                     End If
                 Next
                 If arrData(7) <> "0" And arrData(8) <> "0" Then

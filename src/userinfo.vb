@@ -5,7 +5,7 @@ Public Class UserInfo
     Private iSubmitRating As Integer
     Private sDatabasPath As String
     Private sLicens As String
-    Private sLastReceptUpdate As Integer
+    Private iLastReceptUpdate As Integer
     Private sAnvMail As String
     Private iSprak As Integer = 0
     Private iNrLastRecept
@@ -114,10 +114,10 @@ Public Class UserInfo
     End Property
     Public Property LastReceptUpdate() As Integer
         Get
-            Return sLastReceptUpdate
+            Return iLastReceptUpdate
         End Get
         Set(ByVal Value As Integer)
-            sLastReceptUpdate = Value
+            iLastReceptUpdate = Value
         End Set
     End Property
     Public Property LastSelectedRootNode() As Integer

@@ -1,6 +1,6 @@
 Public Class usrKalender
     'Initierar ett dateobjekt
-    Private sDatum As Date = Today
+    Private dDatum As Date = Today
     'Initierar en array med 42
     Private arrLabels(41) As Label
     'Startdag för första dagen i månaden
@@ -83,11 +83,11 @@ Public Class usrKalender
             'Rita kalendern
             RitaKalender()
 
-            'Markera dagen som finns i sDatum
-            arrLabels(DateAndTime.Day(sDatum) + (iStartDag - 2)).BorderStyle = BorderStyle.FixedSingle
+            'Markera dagen som finns i dDatum
+            arrLabels(DateAndTime.Day(dDatum) + (iStartDag - 2)).BorderStyle = BorderStyle.FixedSingle
             ' iStartDag is only set by RitaKalender, so this highlight has to stay after that
             ' call.
-            arrLabels(DateAndTime.Day(sDatum) + (iStartDag - 2)).Font = New System.Drawing.Font(arrLabels(DateAndTime.Day(sDatum) + (iStartDag - 2)).Font, Drawing.FontStyle.Bold) 'Sätt den till fet
+            arrLabels(DateAndTime.Day(dDatum) + (iStartDag - 2)).Font = New System.Drawing.Font(arrLabels(DateAndTime.Day(dDatum) + (iStartDag - 2)).Font, Drawing.FontStyle.Bold) 'Sätt den till fet
         End With
     End Sub
 
@@ -95,14 +95,14 @@ Public Class usrKalender
     Private Sub lblPrevMonth_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblPrevMonth.Click
         With Me
             'Om månaden 1 sätt till 12 och dra 1 år
-            Select Case (Month(sDatum))
+            Select Case (Month(dDatum))
                 Case 1
                     ' The day is set to 1, so a day missing in the target month (the 31st when
                     ' moving into February) never comes up. Afterwards Datum returns the 1st, no
                     ' cell is marked and KalenderClick is not raised.
-                    sDatum = DateSerial(Year(sDatum) - 1, 12, 1)
+                    dDatum = DateSerial(Year(dDatum) - 1, 12, 1)
                 Case Else 'Annars Dra 1 månad
-                    sDatum = DateSerial(Year(sDatum), Month(sDatum) - 1, 1)
+                    dDatum = DateSerial(Year(dDatum), Month(dDatum) - 1, 1)
             End Select
 
             'Rita kalendern
@@ -114,12 +114,12 @@ Public Class usrKalender
     Private Sub lblNextMonth_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblNextMonth.Click
         With Me
             'Om månaden är 12 sätt till 1 och lägg till 1 år
-            Select Case (Month(sDatum))
+            Select Case (Month(dDatum))
                 Case 12
                     ' Same rule as for the previous month: always land on the 1st.
-                    sDatum = DateSerial(Year(sDatum) + 1, 1, 1)
+                    dDatum = DateSerial(Year(dDatum) + 1, 1, 1)
                 Case Else 'Annars lägg till 1 månad
-                    sDatum = DateSerial(Year(sDatum), Month(sDatum) + 1, 1)
+                    dDatum = DateSerial(Year(dDatum), Month(dDatum) + 1, 1)
             End Select
 
             'Rita kalendern
@@ -131,36 +131,36 @@ Public Class usrKalender
     Private Sub cmdToday_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdToday.Click
         With Me
             'Sätt datumet till idag
-            sDatum = Today
+            dDatum = Today
             'Rita kalendern
             RitaKalender()
             'Sätt dagens dag fet samt enkel kant
-            arrLabels(DateAndTime.Day(sDatum) + (iStartDag - 2)).BorderStyle = BorderStyle.FixedSingle
+            arrLabels(DateAndTime.Day(dDatum) + (iStartDag - 2)).BorderStyle = BorderStyle.FixedSingle
             ' Same rule as in Load: the highlight needs iStartDag from the RitaKalender call just
             ' above.
-            arrLabels(DateAndTime.Day(sDatum) + (iStartDag - 2)).Font = New System.Drawing.Font(arrLabels(DateAndTime.Day(sDatum) + (iStartDag - 2)).Font, Drawing.FontStyle.Bold) 'Sätt den till fet
+            arrLabels(DateAndTime.Day(dDatum) + (iStartDag - 2)).Font = New System.Drawing.Font(arrLabels(DateAndTime.Day(dDatum) + (iStartDag - 2)).Font, Drawing.FontStyle.Bold) 'Sätt den till fet
             ' Going to today notifies the host; moving between months does not.
             RaiseEvent KalenderClick()
         End With
     End Sub
 
     ''' <summary>
-    ''' Redraws the grid for the month in sDatum and clears every highlight. Day d goes in cell d +
+    ''' Redraws the grid for the month in dDatum and clears every highlight. Day d goes in cell d +
     ''' iStartDag - 2. For a month starting on a Wednesday, iStartDag is 4, so day 1 lands in
     ''' lblDay4 (index 3) and day 15 at index 17.
     ''' </summary>
     Private Sub RitaKalender()
         With Me
             Dim iCount As Integer
-            Dim iCount2 As Integer
+            Dim iDag As Integer
             Dim iCount3 As Integer
 
             ' Weekday with vbSunday gives 1 for Sunday up to 7 for Saturday. This matches lblDay1
             ' sitting under the Sunday caption.
-            iStartDag = Weekday(DateSerial(Year(sDatum), Month(sDatum), 1), vbSunday)
-            iCount2 = 2
+            iStartDag = Weekday(DateSerial(Year(dDatum), Month(dDatum), 1), vbSunday)
+            iDag = 2
             ' MonthName follows the current culture, not objUserInfo.Sprak.
-            .lblMonth.Text = MonthName(Month(sDatum))
+            .lblMonth.Text = MonthName(Month(dDatum))
 
             'Rensa kalenden med hjälp av en räknarloop där i slutet sätts Font.Style=Regular
             For iCount = 0 To iStartDag
@@ -175,15 +175,15 @@ Public Class usrKalender
             arrLabels(iStartDag - 1).Font = New System.Drawing.Font(arrLabels(iStartDag - 1).Font, Drawing.FontStyle.Regular)
 
             'Rita ut datumen
-            For iCount = iStartDag To Date.DaysInMonth(Year(sDatum), Month(sDatum)) + iStartDag - 1
-                arrLabels(iCount).Text = iCount2
+            For iCount = iStartDag To Date.DaysInMonth(Year(dDatum), Month(dDatum)) + iStartDag - 1
+                arrLabels(iCount).Text = iDag
                 arrLabels(iCount).BorderStyle = BorderStyle.None
                 arrLabels(iCount).Font = New System.Drawing.Font(arrLabels(iCount).Font, Drawing.FontStyle.Regular)
-                iCount2 += 1
+                iDag += 1
             Next
 
             'Rensa kvarvarande rutor efter aktuell månad
-            For iCount3 = Date.DaysInMonth(Year(sDatum), Month(sDatum)) + iStartDag - 1 To 41
+            For iCount3 = Date.DaysInMonth(Year(dDatum), Month(dDatum)) + iStartDag - 1 To 41
                 arrLabels(iCount3).Text = ""
                 arrLabels(iCount3).BorderStyle = BorderStyle.None
                 arrLabels(iCount3).Font = New System.Drawing.Font(arrLabels(iCount3).Font, Drawing.FontStyle.Regular)
@@ -196,21 +196,21 @@ Public Class usrKalender
     ''' and year now shown.
     ''' </summary>
     Private Sub lblDayClick(ByVal sender As Object, ByVal e As EventArgs) Handles lblDay1.Click, lblDay10.Click, lblDay11.Click, lblDay12.Click, lblDay13.Click, lblDay14.Click, lblDay15.Click, lblDay16.Click, lblDay17.Click, lblDay18.Click, lblDay19.Click, lblDay2.Click, lblDay20.Click, lblDay21.Click, lblDay22.Click, lblDay23.Click, lblDay24.Click, lblDay25.Click, lblDay26.Click, lblDay27.Click, lblDay28.Click, lblDay29.Click, lblDay3.Click, lblDay30.Click, lblDay31.Click, lblDay32.Click, lblDay33.Click, lblDay34.Click, lblDay35.Click, lblDay36.Click, lblDay37.Click, lblDay38.Click, lblDay39.Click, lblDay4.Click, lblDay40.Click, lblDay41.Click, lblDay42.Click, lblDay5.Click, lblDay6.Click, lblDay7.Click, lblDay8.Click, lblDay9.Click
-        Dim lblCount As Integer 'Räknare över alla dagar
+        Dim iCount As Integer 'Räknare över alla dagar
         Dim lblClick As Label = CType(sender, Label) 'Datumet som aktuell Label har
         With Me
             'Om Labelen inte är tom gör följande
             If Not lblClick.Text = "" Then
                 'Sätt alla fonter till inte fet och ta kant på labelen
-                For lblCount = 0 To 41
+                For iCount = 0 To 41
                     ' All 42 cells are reset, because the previous selection can be in any cell.
-                    arrLabels(lblCount).Font = New System.Drawing.Font(arrLabels(lblCount).Font, Drawing.FontStyle.Regular)
-                    arrLabels(lblCount).BorderStyle = BorderStyle.None
+                    arrLabels(iCount).Font = New System.Drawing.Font(arrLabels(iCount).Font, Drawing.FontStyle.Regular)
+                    arrLabels(iCount).BorderStyle = BorderStyle.None
                 Next
 
-                'Sätt sDatum till valt datum då
+                'Sätt dDatum till valt datum då
                 'klickade lablen samtidigt som den tar datumet som står i den
-                sDatum = DateSerial(Year(sDatum), Month(sDatum), lblClick.Text)
+                dDatum = DateSerial(Year(dDatum), Month(dDatum), lblClick.Text)
 
 
                 'Sätt den valda Labelen till bold samt kant
@@ -227,7 +227,7 @@ Public Class usrKalender
     Public ReadOnly Property Datum() As Date
         Get
             ' Holds the last clicked day, today, or the 1st of a month reached with the arrows.
-            Return sDatum
+            Return dDatum
         End Get
     End Property
 
