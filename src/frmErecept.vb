@@ -75,7 +75,7 @@ Public Class frmErecept
                     objErecept.SmtpServer = DoEscape(.txtSmtp.Text)
                     ' If the port is not a number from 0 to 65535, From and SmtpServer are already
                     ' changed in memory. Nothing is saved, and the settings panel stays open.
-                    If IsNumeric(.txtPort.Text) = True AndAlso CDbl(.txtPort.Text) >= 0 AndAlso CDbl(.txtPort.Text) <= 65535 Then
+                    If IsNumeric(.txtPort.Text) = True AndAlso CDbl(.txtPort.Text) >= System.Net.IPEndPoint.MinPort AndAlso CDbl(.txtPort.Text) <= System.Net.IPEndPoint.MaxPort Then
                         objErecept.Port = CInt(DoEscape(.txtPort.Text))
                     Else
                         Select Case objUserInfo.Sprak

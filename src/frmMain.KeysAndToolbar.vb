@@ -366,8 +366,6 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub lblWeekDayClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim objLabel As Label
-        objLabel = sender
     End Sub
 
     Private Sub btnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrint.Click
@@ -399,15 +397,9 @@ Partial Public Class frmMain
 
 
     Private Sub lblDateClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim objDate As Label
-        objDate = sender
-
     End Sub
 
     Private Sub lstMatsedelDragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles lstMatsedel5.DragEnter, lstMatsedel4.DragEnter, lstMatsedel3.DragEnter, lstMatsedel2.DragEnter, lstMatsedel1.DragEnter, lstMatsedel0.DragEnter, lstMatsedel6.DragEnter
-
-        Dim lstBox As ListBox
-        lstBox = sender
 
         ' Data that can't be given as text leaves Effect at None, and the list refuses the drop.
         If e.Data.GetDataPresent(DataFormats.Text, True) Then

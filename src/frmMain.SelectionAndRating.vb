@@ -234,7 +234,7 @@ Partial Public Class frmMain
 
     Private Sub chkWebRank_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkWebRank.CheckedChanged
         ' Unchecked stores 0 and Checked stores 1. Indeterminate would store 2.
-        objUserInfo.SubmitRating = CInt(chkWebRank.CheckState)
+        objUserInfo.SubmitRating = chkWebRank.CheckState
     End Sub
 
     Private Sub chkFavorite_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkFavorite.CheckedChanged
@@ -244,7 +244,7 @@ Partial Public Class frmMain
         If chkFavorite.Enabled = True And IsArray(arrRecept) = True Then
             ' The Boolean is concatenated into the SQL as the text True or False. Column 0 of
             ' arrRecept holds the recipe uid.
-            objRs.UpdateRecordset("UPDATE tblRecept SET favorit = " & chkFavorite.Checked & " WHERE uid=" & CInt(arrRecept(0, 0)) & ";")
+            objRs.UpdateRecordset("UPDATE tblRecept SET favorit = " & chkFavorite.Checked & " WHERE uid=" & arrRecept(0, 0) & ";")
             Select Case chkFavorite.CheckState
                 Case CheckState.Checked
                     ' Favourites sit under root node 1. Category keys are "1" plus arrRecept(10,

@@ -9,7 +9,6 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub browserUpdater_DocumentCompleted(ByVal sender As Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles browserUpdater.DocumentCompleted
 
-        Dim sStatus As String
         Dim newUID As String = ""
         Dim webUIDstart As Integer
         Dim newVersion, currentVersion, iStart, iEnd As Integer
@@ -18,10 +17,9 @@ Partial Public Class frmMain
             With Me
                 Select Case iWebUpdaterStatus
                     Case 1
-                        sStatus = .browserUpdater.DocumentText
                         ' The whole response body must be exactly "Success"; any other text counts
                         ' as a failure.
-                        If sStatus = "Success" Then
+                        If .browserUpdater.DocumentText = "Success" Then
                             Select Case objUserInfo.Sprak
                                 Case enumSprak.Engelska
                                     .lblStatus.Text = "Rating submitted successfully"
@@ -357,18 +355,16 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub lblBetyg_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblBetyg.Click
-        Dim lblCheck As String
         With Me
-            lblCheck = .lblBetyg.Text
             ' Switches between local and web ratings in both languages; any other label text is
             ' left unchanged.
-            If lblCheck = "recept med betyg" Then
+            If .lblBetyg.Text = "recept med betyg" Then
                 .lblBetyg.Text = "recept med webbetyg"
-            ElseIf lblCheck = "recept med webbetyg" Then
+            ElseIf .lblBetyg.Text = "recept med webbetyg" Then
                 .lblBetyg.Text = "recept med betyg"
-            ElseIf lblCheck = "recipes rated" Then
+            ElseIf .lblBetyg.Text = "recipes rated" Then
                 .lblBetyg.Text = "recipes webrated"
-            ElseIf lblCheck = "recipes webrated" Then
+            ElseIf .lblBetyg.Text = "recipes webrated" Then
                 .lblBetyg.Text = "recipes rated"
             End If
         End With

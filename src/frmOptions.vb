@@ -16,8 +16,8 @@ Public Class frmOptions
             End If
             'Save user preferences.
             objUserInfo.NrLatestRecipes = CInt(Trim(txtNrLatestRecept.Text))
-            objUserInfo.CheckForUpdates = CInt(chkUpdatesStartup.CheckState)
-            objUserInfo.SubmitRecipes = CInt(chkSubmitRecept.CheckState)
+            objUserInfo.CheckForUpdates = chkUpdatesStartup.CheckState
+            objUserInfo.SubmitRecipes = chkSubmitRecept.CheckState
 
             ' The close, reopen and restart steps run only when the database or the language
             ' changed. DbLang is held as a string, so it is converted before comparing with the
@@ -105,8 +105,8 @@ Public Class frmOptions
             ' the Swedish database controls.
             .cmbSprak.SelectedIndex = objUserInfo.Sprak
             .txtNrLatestRecept.Text = objUserInfo.NrLatestRecipes.ToString
-            .chkUpdatesStartup.CheckState = CType(objUserInfo.CheckForUpdates, CheckState)
-            .chkSubmitRecept.CheckState = CType(objUserInfo.SubmitRecipes, CheckState)
+            .chkUpdatesStartup.CheckState = objUserInfo.CheckForUpdates
+            .chkSubmitRecept.CheckState = objUserInfo.SubmitRecipes
 
             'Set language dependent strings.
             Select Case objUserInfo.Sprak

@@ -8,12 +8,11 @@ Public Class UserInfo
     Private iLastReceptUpdate As Integer
     Private sAnvMail As String
     Private iSprak As Integer = 0
-    Private iNrLastRecept
+    Private iNrLastRecept As Integer
     Private iCheckForUpdates As Integer
     Private iSubmitRecipes As Integer
     Private sDbLang As String
     Private iWinMaximized As Integer
-    Private iCurrentVersion As Integer
     Private sBildPath As String
     Private sNyttReceptUrlBugg As String
 
@@ -29,7 +28,7 @@ Public Class UserInfo
             .SubmitRating = 0
             .NrLatestRecipes = 20
             .AnvMail = "trial_" & Environment.UserName & "@" & Environment.UserDomainName
-            .DbLang = CStr(0)
+            .DbLang = "0"
             .LastReceptUpdate = 0
         End With
         ' The defaults set above are what CreateUserInfo writes on first run, so they must be
@@ -63,11 +62,10 @@ Public Class UserInfo
         Get
             ' Version parts are joined as text, then parsed. For example, Major 2, Minor 10,
             ' Build 5 gives "2105", which is 2105. The value is recomputed on every read.
-            iCurrentVersion = _
+            Return _
                 CInt(My.Application.Info.Version.Major & _
                 My.Application.Info.Version.Minor & _
                 My.Application.Info.Version.Build)
-            Return iCurrentVersion
         End Get
     End Property
     Public Property WinMaximized() As Integer
@@ -104,9 +102,7 @@ Public Class UserInfo
     End Property
     Public Property NrLatestRecipes() As Integer
         Get
-            ' The backing field is declared without a type, so the value is converted to Integer
-            ' on every read.
-            Return CInt(iNrLastRecept)
+            Return iNrLastRecept
         End Get
         Set(ByVal Value As Integer)
             iNrLastRecept = Value
@@ -368,7 +364,7 @@ Public Class UserInfo
             iEndPos = InStr(sTemp, sTaggar(23), CompareMethod.Text)
             DbLang = Mid(sTemp, iStartPos, iEndPos - iStartPos)
         Catch ex As Exception
-            DbLang = CStr(0)
+            DbLang = "0"
         End Try
 
         Try
