@@ -242,13 +242,13 @@ Partial Public Class frmMain
         Select Case Me.WindowState
             Case FormWindowState.Maximized
                 ' A minimized window leaves iWinMaximized at its last value.
-                iWinMaximized = 2
+                iWinMaximized = FormWindowState.Maximized
             Case FormWindowState.Normal
-                iWinMaximized = 0
+                iWinMaximized = FormWindowState.Normal
         End Select
 
         Select Case objUserInfo.WinMaximized
-            Case 2
+            Case FormWindowState.Maximized
                 ' This is reset before WindowState is set, because setting it raises Resize again.
                 ' The saved maximized state is applied only once.
                 objUserInfo.WinMaximized = -1

@@ -1,5 +1,3 @@
-Imports ADODB
-Imports System.ComponentModel
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
@@ -9,9 +7,7 @@ Partial Public Class frmMain
     ''' Else.
     ''' </summary>
     Private Sub treeViewRecept_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles treeViewRecept.AfterSelect, treeViewSearch.AfterSelect
-        Dim nodePath As String = Mid(e.Node.Name, 1, 1)
-
-        Select Case nodePath
+        Select Case Mid(e.Node.Name, 1, 1)
             ' Favourite entries are added with the prefix "4" in chkFavorite_CheckedChanged, so
             ' selecting a favourite behaves like selecting a recipe.
             Case "2", "4", "6"
@@ -286,6 +282,4 @@ Partial Public Class frmMain
         End If
 
     End Sub
-#Region " Windows Form Designer generated code "
-#End Region
 End Class
