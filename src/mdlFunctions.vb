@@ -657,8 +657,8 @@ Module mdlFunctions
 
 
     Sub DownloadRecept()
-        Dim arr1 As Array
-        Dim arr2 As Array
+        Dim arrKategori As Array
+        Dim arrSenaste As Array
         Dim arrData(12) As String
         Dim x As Integer
         Dim i As Integer
@@ -693,13 +693,13 @@ Module mdlFunctions
                 End If
                 arrCheck = objRs.GetRecordset("SELECT uid FROM tblRecept WHERE webuid=" & Val(arrData(0)) & ";")
                 If Not IsArray(arrCheck) Then
-                    arr1 = objRs.GetRecordset("SELECT uid FROM tblKategorier WHERE kategori='" & SqlText(arrData(12)) & "';")
-                    If IsArray(arr1) Then
-                        arrData(2) = arr1(0, 0)
+                    arrKategori = objRs.GetRecordset("SELECT uid FROM tblKategorier WHERE kategori='" & SqlText(arrData(12)) & "';")
+                    If IsArray(arrKategori) Then
+                        arrData(2) = arrKategori(0, 0)
                     Else
                         objRs.UpdateRecordset("INSERT INTO tblKategorier (webuid, kategori) VALUES (" & Val(arrData(2)) & ", '" & SqlText(arrData(12)) & "');")
-                        arr2 = objRs.GetRecordset("SELECT TOP 1 uid FROM tblKategorier ORDER BY uid DESC;")
-                        arrData(2) = arr2(0, 0)
+                        arrSenaste = objRs.GetRecordset("SELECT TOP 1 uid FROM tblKategorier ORDER BY uid DESC;")
+                        arrData(2) = arrSenaste(0, 0)
                     End If
 
                     objRs.UpdateRecordset("INSERT INTO tblRecept (webuid, titel, kategori, portioner, tid, ingredienser, anvisningar, rating, epost, anvnamn, hemsida) VALUES (" & _
@@ -718,8 +718,8 @@ Module mdlFunctions
                 End If
                 iTidRating = 0
             Next
-            arr2 = objRs.GetRecordset("SELECT TOP 1 uid FROM tblRecept ORDER BY uid DESC;")
-            objUserInfo.LastSelectedRecept = arr2(0, 0)
+            arrSenaste = objRs.GetRecordset("SELECT TOP 1 uid FROM tblRecept ORDER BY uid DESC;")
+            objUserInfo.LastSelectedRecept = arrSenaste(0, 0)
             If iCount = 0 Then
                 Select Case objUserInfo.Sprak
                     Case enumSprak.Svenska
