@@ -117,7 +117,7 @@ Partial Public Class frmMain
                     Case 5
                         If .browserUpdater.DocumentTitle = "#Latest version#" Then
                             'Check version number for latest version
-                            currentVersion = My.Application.Info.Version.Major & My.Application.Info.Version.Minor & My.Application.Info.Version.Build
+                            currentVersion = objUserInfo.CurrentVersion
                             sDocumentText = .browserUpdater.DocumentText
                             sTagAvsluta = ""
                             'Check if the latest version is actually latest
